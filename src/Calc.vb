@@ -516,12 +516,12 @@ Module Calc
             If deviceTotal Then
                 ' This class list must stay the same as the one in isOutputDeviceStandard.
                 Select Case deviceArray(deviceId).deviceClass
-                    Case deviceClassification.OUTPUT_DEVICE, _
-                         deviceClassification.MARSHALLING_PANEL, _
-                         deviceClassification.FIRE_ALARM_INFO_PANEL, _
-                         deviceClassification.REMOTE_INDICATOR, _
-                         deviceClassification.MIMIC_PANEL, _
-                         deviceClassification.SOUNDER
+                    Case deviceClassification.STANDARD_MULTI_STROBE, _
+                         deviceClassification.STANDARD_MULTI_SOUNDER, _
+                         deviceClassification.STANDARD_MULTI_SOUNDER_STROBE, _
+                         deviceClassification.STANDARD_STROBE, _
+                         deviceClassification.STANDARD_SOUNDER, _
+                         deviceClassification.STANDARD_SOUNDER_STROBE
                         standardDeviceCount += deviceTotal
                 End Select
             End If
@@ -537,12 +537,12 @@ Module Calc
             If deviceTotal Then
                 ' This class list must stay the same as the one in isOutputDeviceEn54pt23.
                 Select Case deviceArray(deviceId).deviceClass
-                    Case deviceClassification.SMOKE_CONTROL_LOOP_OUTPUT_DEVICE, _
-                         deviceClassification.PRIORITY_OUTPUT_RELAY, _
-                         deviceClassification.STAIRWELL_INTEGRAL_PANEL, _
-                         deviceClassification.REMOTE_RESET, _
-                         deviceClassification.POWER_SUPPLY_MODULE, _
-                         deviceClassification.REPEATER_PANEL_SMOKE_CONTROL
+                    Case deviceClassification.EN54PT23_MULTI_STROBE, _
+                         deviceClassification.EN54PT23_MULTI_SOUNDER, _
+                         deviceClassification.EN54PT23_MULTI_SOUNDER_STROBE, _
+                         deviceClassification.EN54PT23_STROBE, _
+                         deviceClassification.EN54PT23_SOUNDER, _
+                         deviceClassification.EN54PT23_SOUNDER_STROBE
                         en54pt23DeviceCount += deviceTotal
                 End Select
             End If
@@ -552,12 +552,12 @@ Module Calc
     'Check if device is output device
     Public Function isOutputDeviceEn54pt23(ByVal deviceNum As Integer) As Boolean
         Select Case deviceArray(deviceNum).deviceClass
-            Case deviceClassification.SMOKE_CONTROL_LOOP_OUTPUT_DEVICE, _
-                 deviceClassification.PRIORITY_OUTPUT_RELAY, _
-                 deviceClassification.STAIRWELL_INTEGRAL_PANEL, _
-                 deviceClassification.REMOTE_RESET, _
-                 deviceClassification.POWER_SUPPLY_MODULE, _
-                 deviceClassification.REPEATER_PANEL_SMOKE_CONTROL
+            Case deviceClassification.EN54PT23_MULTI_STROBE, _
+                 deviceClassification.EN54PT23_MULTI_SOUNDER, _
+                 deviceClassification.EN54PT23_MULTI_SOUNDER_STROBE, _
+                 deviceClassification.EN54PT23_STROBE, _
+                 deviceClassification.EN54PT23_SOUNDER, _
+                 deviceClassification.EN54PT23_SOUNDER_STROBE
                 Return True
             Case Else
                 Return False
@@ -566,12 +566,12 @@ Module Calc
 
     Public Function isOutputDeviceStandard(ByVal deviceNum As Integer) As Boolean
         Select Case deviceArray(deviceNum).deviceClass
-            Case deviceClassification.OUTPUT_DEVICE, _
-                 deviceClassification.MARSHALLING_PANEL, _
-                 deviceClassification.FIRE_ALARM_INFO_PANEL, _
-                 deviceClassification.REMOTE_INDICATOR, _
-                 deviceClassification.MIMIC_PANEL, _
-                 deviceClassification.SOUNDER
+            Case deviceClassification.STANDARD_MULTI_STROBE, _
+                 deviceClassification.STANDARD_MULTI_SOUNDER, _
+                 deviceClassification.STANDARD_MULTI_SOUNDER_STROBE, _
+                 deviceClassification.STANDARD_STROBE, _
+                 deviceClassification.STANDARD_SOUNDER, _
+                 deviceClassification.STANDARD_SOUNDER_STROBE
                 Return True
             Case Else
                 Return False

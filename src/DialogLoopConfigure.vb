@@ -56,7 +56,7 @@ Class DialogLoopConfigure
         Select Case dialogLoopStructure.mk3LoopCSA
             ' A value missing from the database is treated as 1.5mm and written back, so the
             ' profile lookup always gets a real cable size.
-            Case mk3LoopCableCSA.MK3_LOOP_CSA_MISSING_FROM_DB, mk3LoopCableCSA.MK3_LOOP_CSA_1_5MM
+            Case mk3LoopCableCSA.MK3_LOOP_CSA_NOT_SET, mk3LoopCableCSA.MK3_LOOP_CSA_1_5MM
                 dialogLoopStructure.mk3LoopCSA = mk3LoopCableCSA.MK3_LOOP_CSA_1_5MM
                 RadioButtonCSA1_5mm.Checked = True
                 RadioButtonCSA2_5mm.Checked = False
@@ -69,7 +69,7 @@ Class DialogLoopConfigure
         Select Case dialogLoopStructure.mk3LoopLoadTopology
             ' A missing topology falls back to lumped, the same default the designer gives the
             ' radio buttons.
-            Case mk3LoopLoadTopology.MK3_LOOP_LOAD_MISSING_FROM_DB, mk3LoopLoadTopology.MK3_LOOP_LOAD_LUMPED
+            Case mk3LoopLoadTopology.MK3_LOOP_LOAD_NOT_SET, mk3LoopLoadTopology.MK3_LOOP_LOAD_LUMPED
                 dialogLoopStructure.mk3LoopLoadTopology = mk3LoopLoadTopology.MK3_LOOP_LOAD_LUMPED
                 RadioButtonLoadDistributed.Checked = False
                 RadioButtonLoadLumped.Checked = True

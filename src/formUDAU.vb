@@ -28,7 +28,7 @@ Public Class formUDAU
         End If
 
         stringtemp = Format(udauTemp.current, "  Alarm current: ###.###")
-        dauNode.Text = CStr(DATASImage.dauuDAU) + " - Micro DAU" + " - Speakers: " + CStr(udauTemp.speakerCount) + commentVolume + stringtemp
+        dauNode.Text = CStr(uDAUPseudoDeviceCount) + " - Micro DAU" + " - Speakers: " + CStr(udauTemp.speakerCount) + commentVolume + stringtemp
 
         Me.Close()
 

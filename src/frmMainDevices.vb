@@ -3,10 +3,6 @@ Imports Microsoft.VisualBasic.FileIO
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents TreeViewCompactSystem As System.Windows.Forms.TreeView
-    Friend WithEvents ContextMenuDevices As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents ContextMenuVA As System.Windows.Forms.ContextMenuStrip
-
     Private Sub createLoopTree(ByRef loopTreeViewNode As TreeNode, ByVal loopId As Integer)
         Dim fileString As String
         Dim selectedNodes As TreeNode()
