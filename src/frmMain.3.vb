@@ -148,7 +148,7 @@ Partial Public Class frmMain
         removeLoopCard()
     End Sub
 
-    Private Sub TreeView1_Click(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub TreeView1_Click(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeViewCompactSystem.Click
         Dim nod As TreeNode
         Dim node As New nodeTagStructure
         Dim xy As New Point(e.X, e.Y)

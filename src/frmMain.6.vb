@@ -265,7 +265,7 @@ Partial Public Class frmMain
         calcCurrents()
 
     End Sub
-    Private Sub TreeViewCompactSystem_DoubleClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub TreeViewCompactSystem_DoubleClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles TreeViewCompactSystem.DoubleClick
         Dim selectedNode As TreeNode
         Dim parentNode As TreeNode
         Dim tagStructure As VariablesPanel.nodeTagStructure
