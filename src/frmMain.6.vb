@@ -179,14 +179,14 @@ Partial Public Class frmMain
                 TreeViewCompactSystem.Nodes.RemoveByKey(searchResult(0).Text)
                 loopCard = loopCard + 1
                 blankNodes(loopCard) = searchResult(0)
-                TreeViewCompactSystem.Nodes.Remove(searchResult(0))
+                searchResult(0).Remove()
             End If
         Next
 
 
         searchResult = TreeViewCompactSystem.Nodes.Find("Audio controller card", True)
         If searchResult.Length <> 0 Then
-            TreeViewCompactSystem.Nodes.Remove(searchResult(0))
+            searchResult(0).Remove()
             ' removeListIndex is the next insert position, so each node found goes directly after
             ' the previous one. Nodes that are absent leave no gap.
             panelNode(0).Nodes.Insert(removeListIndex, searchResult(0))
@@ -195,7 +195,7 @@ Partial Public Class frmMain
 
         searchResult = TreeViewCompactSystem.Nodes.Find("Aux supply", True)
         If searchResult.Length <> 0 Then
-            TreeViewCompactSystem.Nodes.Remove(searchResult(0))
+            searchResult(0).Remove()
             panelNode(0).Nodes.Insert(removeListIndex, searchResult(0))
             removeListIndex += 1
         End If
@@ -203,33 +203,33 @@ Partial Public Class frmMain
 
         searchResult = TreeViewCompactSystem.Nodes.Find("BACnet", True)
         If searchResult.Length <> 0 Then
-            TreeViewCompactSystem.Nodes.Remove(searchResult(0))
+            searchResult(0).Remove()
             panelNode(0).Nodes.Insert(removeListIndex, searchResult(0))
             removeListIndex += 1
         End If
 
         For Each blankNode In TreeViewCompactSystem.Nodes.Find("Network", True)
-            TreeViewCompactSystem.Nodes.Remove(blankNode)
+            blankNode.Remove()
             panelNode(0).Nodes.Insert(removeListIndex, blankNode)
             removeListIndex += 1
         Next
 
         searchResult = TreeViewCompactSystem.Nodes.Find("RS485 Repeat Panel", True)
         If searchResult.Length <> 0 Then
-            TreeViewCompactSystem.Nodes.Remove(searchResult(0))
+            searchResult(0).Remove()
             panelNode(0).Nodes.Insert(removeListIndex, searchResult(0))
             removeListIndex += 1
         End If
 
         searchResult = TreeViewCompactSystem.Nodes.Find("Master Alarms", True)
         If searchResult.Length <> 0 Then
-            TreeViewCompactSystem.Nodes.Remove(searchResult(0))
+            searchResult(0).Remove()
             panelNode(0).Nodes.Insert(removeListIndex, searchResult(0))
             removeListIndex += 1
         End If
 
         ' The loops are added after everything already under the panel, in loop number order.
-        addIndex = panelNode(0).Nodes.Count + 1
+        addIndex = panelNode(0).Nodes.Count
         For i = 1 To loopCard
             panelNode(0).Nodes.Insert(addIndex, blankNodes(i))
             addIndex = addIndex + 1

@@ -10,6 +10,7 @@ Imports System.Threading
 Friend Module Ui
     Private ReadOnly work As New Concurrent.BlockingCollection(Of Action)
     Private uiThread As Thread
+    Private stuck As Boolean
     Private ticker As Windows.Forms.Timer
     Private ReadOnly boxAnswers As New Queue(Of String)
     Private ReadOnly dialogHandlers As New Queue(Of Action(Of Form))
@@ -26,6 +27,7 @@ Friend Module Ui
 
     ''' <summary>Runs the action on the UI thread and waits for it; its failure fails the test.</summary>
     Public Sub Run(action As Action)
+        If stuck Then Throw New TimeoutException("an earlier test left the UI thread busy")
         If uiThread Is Nothing Then
             uiThread = New Thread(Sub()
                                       ticker = New Windows.Forms.Timer With {.Interval = 50}
@@ -56,7 +58,8 @@ Friend Module Ui
                          finished.Set()
                      End Try
                  End Sub)
-        If Not finished.Wait(TimeSpan.FromMinutes(3)) Then Throw New TimeoutException("UI work did not finish")
+        stuck = Not finished.Wait(TimeSpan.FromSeconds(CInt(If(Environment.GetEnvironmentVariable("UI_TIMEOUT"), "180"))))
+        If stuck Then Throw New TimeoutException("UI work did not finish; open: " & String.Join(", ", Application.OpenForms.Cast(Of Form)().Select(Function(f) f.Name & If(f.Modal, "(modal)", ""))))
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
@@ -87,38 +90,46 @@ Friend Module Ui
         Loop
     End Sub
 
+    ''' <summary>
+    ''' Each tick looks for the newest modal form not yet being answered and answers it from a
+    ''' posted call, so that the timer keeps ticking inside any modal box that the answer opens.
+    ''' </summary>
     Private Sub answerModal(sender As Object, e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().Reverse().ToList()
-            If f.Modal AndAlso f.Visible AndAlso Not handling.Contains(f) Then
+            If f.Modal AndAlso f.Visible AndAlso f.IsHandleCreated AndAlso Not handling.Contains(f) Then
                 handling.Add(f)
-                Try
-                    If f.GetType().Name = "MessageBoxForm" Then
-                        Dim text = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                        Boxes.Add(f.Text & ": " & CStr(text?.GetValue(f)))
-                        Dim wanted = If(boxAnswers.Count > 0, boxAnswers.Dequeue(), Nothing)
-                        Dim buttons = f.Controls.OfType(Of Button)().ToList()
-                        Dim button = buttons.FirstOrDefault(Function(b) b.Text.Replace("&", "") = If(wanted, "OK"))
-                        If button Is Nothing And wanted Is Nothing Then button = buttons.FirstOrDefault()
-                        If button Is Nothing Then
-                            Errors.Add("No button " & wanted & " on " & f.Text)
-                            f.Close()
-                        Else
-                            button.PerformClick()
-                        End If
-                    ElseIf dialogHandlers.Count > 0 Then
-                        dialogHandlers.Dequeue()(f)
-                    Else
-                        Errors.Add("Unexpected dialog " & f.GetType().Name)
-                        f.Close()
-                    End If
-                Catch ex As Exception
-                    Errors.Add(ex.ToString())
-                Finally
-                    handling.Remove(f)
-                End Try
+                f.BeginInvoke(New Action(Sub() answer(f)))
                 Exit For
             End If
         Next
+    End Sub
+
+    Private Sub answer(f As Form)
+        Try
+            If f.GetType().Name = "MessageBoxForm" Then
+                Dim text = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Boxes.Add(f.Text & ": " & CStr(text?.GetValue(f)))
+                Dim wanted = If(boxAnswers.Count > 0, boxAnswers.Dequeue(), Nothing)
+                Dim buttons = f.Controls.OfType(Of Button)().ToList()
+                Dim button = buttons.FirstOrDefault(Function(b) b.Text.Replace("&", "") = If(wanted, "OK"))
+                If button Is Nothing And wanted Is Nothing Then button = buttons.FirstOrDefault()
+                If button Is Nothing Then
+                    Errors.Add("No button " & wanted & " on " & f.Text)
+                    f.Close()
+                Else
+                    button.PerformClick()
+                End If
+            ElseIf dialogHandlers.Count > 0 Then
+                dialogHandlers.Dequeue()(f)
+            Else
+                Errors.Add("Unexpected dialog " & f.GetType().Name)
+                f.Close()
+            End If
+        Catch ex As Exception
+            Errors.Add(ex.ToString())
+        Finally
+            handling.Remove(f)
+        End Try
     End Sub
 
     ''' <summary>
@@ -130,6 +141,7 @@ Friend Module Ui
             Global.CompactZALBEFEN.My.MyProject.Forms.FormSplashScreen.Show()
             WaitUntil(Function() Main.Visible AndAlso Not Global.CompactZALBEFEN.My.MyProject.Forms.FormSplashScreen.Visible)
         End If
+        Global.CompactZALBEFEN.My.MyProject.Forms.loopOptions.loadLoopOptionDefaults()
         If Not VariablesPanel.configSaved Then Answer("Yes")
         Main.ZALBEFENNewConfigToolStripMenuItem.PerformClick()
         If fill Then
@@ -139,6 +151,10 @@ Friend Module Ui
         End If
         Boxes.Clear()
     End Sub
+
+    Public Function Forms() As Global.CompactZALBEFEN.My.MyProject.MyForms
+        Return Global.CompactZALBEFEN.My.MyProject.Forms
+    End Function
 
     Public Function Node(key As String, Optional index As Integer = 0) As TreeNode
         Return Main.TreeViewCompactSystem.Nodes.Find(key, True)(index)
