@@ -528,12 +528,14 @@ Partial Public Class frmMain
         loopCountTotal = 0
         accFitted = False
         AuxSupplyFitted = False
+        AddAuxSupplyToolStripMenuItem.Enabled = True
         accNode = Nothing
         networkCount = 0
         repeatCount = 0
         fibreNetworkCount = 0
         copperNetworkCount = 0
         BACnetFitted = False
+        AddBACnetCardToolStripMenuItem.Enabled = True
         ' Two master alarm circuits, numbered 1 and 2.
         For loopCount = 1 To 2
             masterAlarmCurrents(loopCount) = 0
