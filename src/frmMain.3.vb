@@ -416,6 +416,7 @@ Partial Public Class frmMain
                 ' This runs for every fitted loop, so each fitted loop must have a vaNodes entry
                 ' at this point.
                 vaNodes(loopNum).Remove()                     'remove microdau
+                vaNodes(loopNum) = Nothing
                 microDAUCount(loopNum) = 0                  ' set microdau count to zero
 
                 For loopCount = 1 To deviceTypeCount                      ' looking through all the devices
@@ -542,6 +543,7 @@ Partial Public Class frmMain
         Next loopCount
         For loopCount = 1 To 2
             loopFitted(loopCount) = False
+            vaNodes(loopCount) = Nothing
             microDAUCount(loopCount) = 0
             mainsDAUCount(loopCount) = 0
             For deviceCount = 1 To deviceTypeCount
@@ -600,7 +602,37 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub AddMicroDAUToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddMicroDAUToolStripMenuItem.Click
+        ' The menu is on a loop's VA Devices node, whose tag holds the loop.
+        Dim vaTag As nodeTagStructure = TreeViewCompactSystem.SelectedNode.Tag
+        Dim loopNum As Integer = vaTag.loopId
 
+        If microDAUCount(loopNum) >= MAX_MICRO_DAUS Then
+            MsgBox("Only " & MAX_MICRO_DAUS & " Micro DAU(s) can be fitted per loop", vbInformation, "Micro DAU Count")
+            Exit Sub
+        End If
+
+        ' A new Micro DAU takes the next slot with one speaker at 0dB, as formUDAU first shows it.
+        microDAUCount(loopNum) += 1
+        DAU = New DAUStructure
+        DAU.DAUType = dauTypeEnum.MICRO_DAU
+        DAU.loopNum = loopNum
+        DAU.deviceId = microDAUCount(loopNum)
+        DAU.speakerCount = 1
+        DAU.volume = 0
+        DAU.current = udau_current_profile(0, 0) * udau_derate
+        dauInfo(loopNum, DAU.deviceId) = DAU
+
+        dauNode = vaNodes(loopNum).Nodes.Add("Micro DAU", "Micro DAU", "DAU", "DAU")
+        dauNode.ContextMenuStrip = ContextMenuMicroDAU
+        dauNode.Tag = DAU
+        dauNode.ToolTipText = "Each Micro DAU increases the device count by " & uDAUPseudoDeviceCount & " devices"
+        dauNode.Text = uDAUPseudoDeviceCount & " - Micro DAU - Speakers: " & DAU.speakerCount & "  Volume: 0dB" & Format(DAU.current, "  Alarm current: ###.###")
+        vaNodes(loopNum).Text = "VA Devices - Effective device count: " & microDAUCount(loopNum) * uDAUPseudoDeviceCount
+        vaNodes(loopNum).Expand()
+
+        configSaved = False
+        calcCurrents()
+        updateLoopNode(loopNum)
     End Sub
 
     Private Sub RemoveMicroDAUToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RemoveMicroDAUToolStripMenuItem.Click

@@ -448,7 +448,7 @@ Partial Public Class frmMain
                                 dauInfo(loop_no, dau_no).speakerCount = configFile.ReadLine
                                 dauInfo(loop_no, dau_no).volume = configFile.ReadLine
                                 ' The current table row is zero-based, so 3 speakers use row 2.
-                                dauInfo(loop_no, dau_no).current = udau_current_profile(dauInfo(loop_no, dau_no).speakerCount - 1, dauInfo(loop_no, dau_no).volume)
+                                dauInfo(loop_no, dau_no).current = udau_current_profile(dauInfo(loop_no, dau_no).speakerCount - 1, dauInfo(loop_no, dau_no).volume) * udau_derate
                             Next
                         End If
                     Next

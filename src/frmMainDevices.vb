@@ -211,6 +211,8 @@ Partial Public Class frmMain
             If loopTempTagStructure.hubNode Then
                 nodeCount = 0
                 For Each tempNode In hubTempNode.Nodes
+                    ' Micro DAU nodes under a VA hub hold a DAUStructure and are counted by the loop.
+                    If Not TypeOf tempNode.Tag Is nodeTagStructure Then Continue For
                     deviceTempTagStructure = tempNode.Tag
                     ' A beam pair counts as two devices. For example, 3 beam pairs and 2 other
                     ' devices give 8.

@@ -47,7 +47,7 @@ Friend Module Ui
                      Try
                          Errors.Clear()
                          action()
-                         Assert.Empty(Errors)
+                         If Errors.Count > 0 Then Throw New Exception(String.Join(vbLf, Errors))
                          Assert.Empty(dialogHandlers)
                          Assert.Empty(boxAnswers)
                      Catch ex As Exception
