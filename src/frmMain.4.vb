@@ -481,6 +481,9 @@ Partial Public Class frmMain
 
                 For loop_no As Integer = 1 To 2
                     If loopFitted(loop_no) = True Then
+                        ' The loop text is shown again with the currents of its Micro DAUs, which
+                        ' constructTree adds after the loop node was written.
+                        updateLoopNode(loop_no)
                         ' Overloaded loops get a warning and are drawn red; all other fitted loops
                         ' are drawn black.
                         loopValid = checkLoopCurrent(loop_no)

@@ -80,6 +80,18 @@ Friend Module Ui
                                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' The next file dialog is answered as a person does: the path typed into its file name box and
+    ''' its Save or Open button clicked.
+    ''' </summary>
+    Public Sub OnFileDialog(path As String)
+        OnDialog(Of Form)(Sub(f)
+                              Dim names = f.Controls.OfType(Of ComboBox)().Where(Function(c) c.GetType() Is GetType(ComboBox)).ToList()
+                              names.Last().Text = path
+                              f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save" Or b.Text = "Open").PerformClick()
+                          End Sub)
+    End Sub
+
     ''' <summary>Pumps messages until the condition holds.</summary>
     Public Sub WaitUntil(condition As Func(Of Boolean), Optional seconds As Integer = 20)
         Dim limit = DateTime.Now.AddSeconds(seconds)
