@@ -900,6 +900,7 @@ Public Class frmInterface
                         treeNodeData.qCurrent = 0.0
                         tn.Text = treeNodeData.nodeName & " - " & treeNodeData.aCurrent & "mA"
                         tn.Tag = treeNodeData
+                        totalSectorCurrent = totalSectorCurrent + nodeCurrent
                     Case "Zone"
                         tn = addZone()
                         treeNodeData = tn.Tag
