@@ -64,12 +64,16 @@ Public Class LoopCardTests
                    Dim seen As String = Nothing
                    Ui.OnDialog(Of DialogLoopConfigure)(Sub(d)
                                                            seen = d.RadioButtonCSA1_5mm.Checked & d.RadioButtonLoadLumped.Checked & d.LabelLengthMin.Text & d.LabelLengthMax.Text & d.OK_Button.Enabled
+                                                           d.ButtonTopologyHelp.PerformClick()
                                                            d.RadioButtonCSA2_5mm.Checked = True
                                                            d.HScrollBarLoopLength.Value = 10
                                                            d.OK_Button.PerformClick()
                                                        End Sub)
                    Ui.Choose(info, Ui.Main.ConfigureLoopToolStripMenuItem)
                    Assert.Equal("TrueTrue50m2000mTrue", seen)
+                   Assert.True(Ui.Forms.TopologyHelp.Visible)
+                   Assert.NotNull(Ui.Forms.TopologyHelp.PictureBox1.Image)
+                   Ui.Forms.TopologyHelp.Close()
                    Assert.Equal("Cable: 2.5mm² x 500m.  Topology: Lumped.  Mode: Enhanced.", Ui.Node("Loop 1").Nodes("Info").Text)
                    Assert.NotNull(Ui.Node("SCubed Devices EN54pt23"))
                    Assert.Equal(200, loopArray(1).loopMaxDeviceCount)
