@@ -154,7 +154,8 @@ Partial Public Class frmMain
         Dim xy As New Point(e.X, e.Y)
         If deviceInfo.Visible Then
             nod = TreeViewCompactSystem.GetNodeAt(xy)
-            If TypeOf nod.Tag Is nodeTagStructure Then
+            ' A click on empty space finds no node.
+            If nod IsNot Nothing AndAlso TypeOf nod.Tag Is nodeTagStructure Then
                 node = nod.Tag
                 If deviceArray(node.deviceId).deviceNode Then
                     deviceInfo.showDevice(nod)

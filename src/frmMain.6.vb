@@ -276,7 +276,7 @@ Partial Public Class frmMain
         selectedNode = TreeViewCompactSystem.SelectedNode
         ' Acts only when the node under the cursor has the same text as the selected node, so
         ' double-clicking empty space does nothing.
-        If parentNode.Text = selectedNode.Text Then
+        If parentNode IsNot Nothing AndAlso parentNode.Text = selectedNode.Text Then
             'Double clicked one of the icons
             If TypeOf selectedNode.Tag Is VariablesPanel.nodeTagStructure Then
                 tagStructure = selectedNode.Tag
