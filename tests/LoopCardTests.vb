@@ -24,16 +24,22 @@ Public Class LoopCardTests
         Ui.Choose(info, Ui.Main.ConfigureLoopToolStripMenuItem)
     End Sub
 
-    ''' <summary>Opens the input dialog from the device's menu, presses Up count times and OK.</summary>
-    Friend Shared Sub SetCount(loopId As Integer, description As String, count As Integer, Optional ok As Boolean = True)
+    ''' <summary>
+    ''' Opens the input dialog from the device's menu, presses Up count times and OK (or Cancel), and
+    ''' returns the dialog's device, current and breaker constraints and the count it then showed.
+    ''' </summary>
+    Friend Shared Function SetCount(loopId As Integer, description As String, count As Integer, Optional ok As Boolean = True) As String
+        Dim labels As String = Nothing
         Ui.OnDialog(Of input)(Sub(d)
                                   For i = 1 To count
                                       d.ButtonUp.PerformClick()
                                   Next
+                                  labels = d.LabelDeviceConstraint.Text & "/" & d.LabelCurrentConstraint.Text & "/" & d.LabelBreakerConstraint.Text & "/" & d.TextBoxHundreds.Text & d.TextBoxTens.Text & d.TextBoxUnits.Text
                                   If ok Then d.OK_Button.PerformClick() Else d.Cancel_Button.PerformClick()
                               End Sub)
         Ui.Choose(deviceNodes(loopId, DeviceId(description)), Ui.Main.SetDeviceToolStripMenuItem)
-    End Sub
+        Return labels
+    End Function
 
     <Fact>
     Public Sub AddStandardLoopCard()
@@ -156,29 +162,12 @@ Public Class LoopCardTests
                    Ui.Fresh()
                    AddStandardLoop()
                    SetCount(1, "SCubed Sounder", 20)
-                   Dim labels As String = Nothing
-                   Ui.OnDialog(Of input)(Sub(d)
-                                             For i = 1 To 26
-                                                 d.ButtonUp.PerformClick()
-                                             Next
-                                             labels = d.LabelDeviceConstraint.Text & "/" & d.LabelCurrentConstraint.Text & "/" & d.LabelBreakerConstraint.Text & "/" & d.TextBoxTens.Text & d.TextBoxUnits.Text
-                                             d.OK_Button.PerformClick()
-                                         End Sub)
-                   Ui.Choose(deviceNodes(1, DeviceId("SCubed Strobe (high power)")), Ui.Main.SetDeviceToolStripMenuItem)
-                   Assert.Equal("33/24/200/24", labels)
+                   Assert.Equal("33/24/200/024", SetCount(1, "SCubed Strobe (high power)", 26))
 
                    Ui.Answer("Yes")
                    Ui.Choose(Ui.Node("Loop 1"), Ui.Main.RemoveLoopCardToolStripMenuItem)
                    AddConfiguredEnLoop()
-                   Ui.OnDialog(Of input)(Sub(d)
-                                             For i = 1 To 17
-                                                 d.ButtonUp.PerformClick()
-                                             Next
-                                             labels = d.LabelDeviceConstraint.Text & "/" & d.LabelCurrentConstraint.Text & "/" & d.LabelBreakerConstraint.Text & "/" & d.TextBoxTens.Text & d.TextBoxUnits.Text
-                                             d.OK_Button.PerformClick()
-                                         End Sub)
-                   Ui.Choose(deviceNodes(1, DeviceId("SQuad EN54pt23 Multisensor Sounder Strobe")), Ui.Main.SetDeviceToolStripMenuItem)
-                   Assert.Equal("84/84/15/15", labels)
+                   Assert.Equal("84/84/15/015", SetCount(1, "SQuad EN54pt23 Multisensor Sounder Strobe", 17))
                End Sub)
     End Sub
 
