@@ -97,9 +97,10 @@ Public Class currentEntry
 
     Private Sub closeForm(currentParam As Double)
 
-        ' returns value and hides form
+        ' returns value, ends the dialog and hides form
         current = currentParam
         txtCurrent.Focus()
+        Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Hide()
 
     End Sub

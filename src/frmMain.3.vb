@@ -414,10 +414,12 @@ Partial Public Class frmMain
         For loopNum = 1 To 2                        ' we are doing what we are going to do, for loop 1 and 2
             If loopFitted(loopNum) = True Then      ' if a loop exists with the iteration of loopcount within loop card..
 
-                ' This runs for every fitted loop, so each fitted loop must have a vaNodes entry
-                ' at this point.
-                vaNodes(loopNum).Remove()                     'remove microdau
-                vaNodes(loopNum) = Nothing
+                ' A loop added after the ACC with Voice hidden, or an EN54pt23 card not yet
+                ' configured when the ACC was added, has no VA Devices node.
+                If vaNodes(loopNum) IsNot Nothing Then
+                    vaNodes(loopNum).Remove()                     'remove microdau
+                    vaNodes(loopNum) = Nothing
+                End If
                 microDAUCount(loopNum) = 0                  ' set microdau count to zero
 
                 For loopCount = 1 To deviceTypeCount                      ' looking through all the devices
@@ -646,6 +648,7 @@ Partial Public Class frmMain
         loopNum = DAU_NODE.loopNum
         microDAUCount(loopNum) -= 1
         removeNode.Remove()
+        vaNodes(loopNum).Text = "VA Devices - Effective device count: " & microDAUCount(loopNum) * uDAUPseudoDeviceCount
 
         ' update currents and tree
         configSaved = False

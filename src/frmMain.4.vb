@@ -32,6 +32,8 @@ Partial Public Class frmMain
             For loop_no = 1 To deviceTypeCount
                 loopArray(tagInfo.loopId).deviceQuantities(loop_no) = 0
             Next
+            vaNodes(tagInfo.loopId) = Nothing
+            microDAUCount(tagInfo.loopId) = 0
 
             selectedNode.Remove()
             configSaved = False
@@ -474,9 +476,6 @@ Partial Public Class frmMain
                 Next
 
                 configFile.Close()
-                ' The configuration is marked saved only after every line has parsed, and before
-                ' the tree is rebuilt from the loaded values.
-                configSaved = True
                 constructTree()
 
                 For loop_no As Integer = 1 To 2
@@ -497,6 +496,9 @@ Partial Public Class frmMain
                     End If
                 Next
                 treeviewSort()
+                ' The configuration is marked saved only after every line has parsed and the tree
+                ' has been rebuilt, since the loop card and BACnet adders clear the flag.
+                configSaved = True
             Else
                 configFile.Close()
                 clearConfiguration()

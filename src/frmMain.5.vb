@@ -296,6 +296,7 @@ Partial Public Class frmMain
                 loopArray(loopId).modeOfOperation = mk3LoopModeOfOperation.LOOP_MODE_ENHANCED   'Default to enhanced.
                 loopArray(loopId).loopMaxAlarmCurrent = 0.8
                 loopArray(loopId).mk3LoopLength = 100 'Set as default.
+                loopArray(loopId).force1km = False
             Else
                 'Apply maximum loop alarm current.
                 If loopArray(loopId).modeOfOperation = mk3LoopModeOfOperation.LOOP_MODE_STANDARD Then

@@ -93,6 +93,7 @@ Public Class ConfigurationTests
                    Assert.False(loopFitted(1))
 
                    Open(path)
+                   Assert.True(configSaved)
                    Assert.Equal(before, Snapshot())
                    Assert.True(Ui.Main.Mins60ToolStripMenuItem.Checked)
                    Assert.Equal(mk3LoopLoadTopology.MK3_LOOP_LOAD_DISTRIBUTED, loopArray(2).mk3LoopLoadTopology)

@@ -36,6 +36,8 @@ Public Class InterfaceTests
                                      End Sub)
         Window.TreeViewInterface.SelectedNode = channel
         Window.SetCurrentToolStripMenuItem.PerformClick()
+        ' The dialog has ended, so both windows take input again.
+        Assert.True(Window.Enabled And Ui.Main.Enabled)
         Return limits
     End Function
 

@@ -153,6 +153,17 @@ Public Class LoopCardTests
                    Assert.Equal("Compact Panel", Ui.Node("Compact Panel").Text)
                    Assert.Equal(0.045, quiescentCurrent, 6)
                    Assert.True(withLoop > quiescentCurrent)
+
+                   ' A Micro DAU on a removed loop is not counted on the card next added in its slot.
+                   Ui.Forms.loopOptions.CheckBoxVoice.Checked = True
+                   AddStandardLoop()
+                   Ui.Choose(Ui.Node("Compact Panel"), Ui.Main.AddAudioControllerCardToolStripMenuItem)
+                   Ui.Choose(vaNodes(1), Ui.Main.AddMicroDAUToolStripMenuItem)
+                   Ui.Answer("Yes")
+                   Ui.Choose(Ui.Node("Loop 1"), Ui.Main.RemoveLoopCardToolStripMenuItem)
+                   AddStandardLoop()
+                   Assert.Equal(0, microDAUCount(1))
+                   Assert.Equal("Loop 1 Standard", Ui.Node("Loop 1").Text)
                End Sub)
     End Sub
 
@@ -271,6 +282,11 @@ Public Class LoopCardTests
                                                        End Sub)
                    Ui.Choose(Ui.Node("Loop 1").Nodes("Info"), Ui.Main.ConfigureLoopToolStripMenuItem)
                    Assert.Equal("1000m", maxLength)
+
+                   Ui.Answer("Yes")
+                   Ui.Choose(Ui.Node("Loop 1"), Ui.Main.RemoveLoopCardToolStripMenuItem)
+                   AddConfiguredEnLoop()
+                   Assert.Equal(2000US, loopArray(1).mk3LoopLength)
                End Sub)
     End Sub
 

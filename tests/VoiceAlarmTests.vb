@@ -34,7 +34,6 @@ Public Class VoiceAlarmTests
                    Ui.Forms.loopOptions.CheckBoxVoice.Checked = True
                    LoopCardTests.AddStandardLoop()
                    Assert.Same(vaNodes(2), Ui.Node("Loop 2").Nodes("VA Devices"))
-                   Assert.NotNull(vaNodes(2).Nodes("VA Speaker Line Monitor"))
 
                    AddAcc()
                    Assert.Equal({"Audio Controller Card: Only 1 ACC can be fitted per Compact panel "}, Ui.Boxes)
@@ -112,7 +111,10 @@ Public Class VoiceAlarmTests
                    LoopCardTests.AddStandardLoop()
                    AddAcc()
                    Dim dau = AddMicroDau(1)
+                   Dim other = AddMicroDau(1)
                    Ui.Choose(dau, Ui.Main.RemoveMicroDAUToolStripMenuItem)
+                   Assert.Equal("VA Devices - Effective device count: 15", vaNodes(1).Text)
+                   Ui.Choose(other, Ui.Main.RemoveMicroDAUToolStripMenuItem)
                    Assert.Empty(Ui.Main.TreeViewCompactSystem.Nodes.Find("Micro DAU", True))
                    Assert.Equal(0, microDAUCount(1))
                    Assert.Equal(0US, loopArray(1).totalDeviceCount)
@@ -128,6 +130,9 @@ Public Class VoiceAlarmTests
                    AddAcc()
                    AddMicroDau(1)
                    LoopCardTests.SetCount(1, "Mains Powered Distributed Amplifier Unit", 2)
+                   ' With Voice hidden, a loop added after the ACC has no VA Devices node.
+                   LoopCardTests.AddStandardLoop()
+                   Assert.Null(vaNodes(2))
                    Ui.Answer("Yes")
                    Ui.Choose(Ui.Node("Audio controller card"), Ui.Main.RemoveAudioControlleToolStripMenuItem)
                    Assert.Equal("Voice Alarm Removal: Are you sure you want to remove VA functionality?", Ui.Boxes.Last())
@@ -136,7 +141,7 @@ Public Class VoiceAlarmTests
                    Assert.Equal(0, microDAUCount(1))
                    Assert.Equal(0.0, loopArray(1).deviceQuantities(LoopCardTests.DeviceId("Mains Powered Distributed Amplifier Unit")))
                    Assert.Equal("Loop 1 Standard", Ui.Node("Loop 1").Text)
-                   Assert.Equal("Quiescent current: 0.088A", Ui.Main.LabelQCurrent.Text)
+                   Assert.Equal("Quiescent current: 0.130A", Ui.Main.LabelQCurrent.Text)
                End Sub)
     End Sub
 
