@@ -157,8 +157,8 @@ Public Class LoopCardTests
                    ' A Micro DAU on a removed loop is not counted on the card next added in its slot.
                    Ui.Forms.loopOptions.CheckBoxVoice.Checked = True
                    AddStandardLoop()
-                   Ui.Choose(Ui.Node("Compact Panel"), Ui.Main.AddAudioControllerCardToolStripMenuItem)
-                   Ui.Choose(vaNodes(1), Ui.Main.AddMicroDAUToolStripMenuItem)
+                   VoiceAlarmTests.AddAcc()
+                   VoiceAlarmTests.AddMicroDau(1)
                    Ui.Answer("Yes")
                    Ui.Choose(Ui.Node("Loop 1"), Ui.Main.RemoveLoopCardToolStripMenuItem)
                    AddStandardLoop()

@@ -2,11 +2,11 @@ Imports CompactZALBEFEN.VariablesPanel
 
 Public Class VoiceAlarmTests
 
-    Private Shared Sub AddAcc()
+    Friend Shared Sub AddAcc()
         Ui.Choose(Ui.Node("Compact Panel"), Ui.Main.AddAudioControllerCardToolStripMenuItem)
     End Sub
 
-    Private Shared Function AddMicroDau(loopId As Integer) As TreeNode
+    Friend Shared Function AddMicroDau(loopId As Integer) As TreeNode
         Ui.Choose(vaNodes(loopId), Ui.Main.AddMicroDAUToolStripMenuItem)
         Return vaNodes(loopId).Nodes.Cast(Of TreeNode)().Last(Function(n) n.Name = "Micro DAU")
     End Function
