@@ -378,9 +378,9 @@ Partial Public Class frmMain
             accNode.ToolTipText = "ACC current: " & 30 & "mA"
             For loop_count = 1 To 2
                 If loopFitted(loop_count) Then
-                    ' VA devices are added to fitted loops that are either Mk2 or configured Mk3.
-                    ' An unconfigured Mk3 loop gets none.
-                    If (loopArray(loop_count).mk3LoopFlag And loopArray(loop_count).mk3LoopConfigured) Or Not loopArray(loop_count).mk3LoopFlag Then
+                    ' VA devices are added to fitted loops that are either Mk2 or configured Mk3,
+                    ' while the loop view shows Voice. An unconfigured Mk3 loop gets none.
+                    If loopOptions.CheckBoxVoice.Checked And ((loopArray(loop_count).mk3LoopFlag And loopArray(loop_count).mk3LoopConfigured) Or Not loopArray(loop_count).mk3LoopFlag) Then
                         addVADevicesToLoop(loopNodes(loop_count))
                         updateLoopNode(loop_count)
                     End If
@@ -428,13 +428,16 @@ Partial Public Class frmMain
                         loopArray(loopNum).deviceQuantities(loopCount) = 0
                     End If
                 Next loopCount
-
-                updateLoopNode(loopNum)
             End If
         Next loopNum
 
         configSaved = False
         calcCurrents()
+
+        ' Loop texts are written once the currents are recalculated.
+        For loopNum = 1 To 2
+            If loopFitted(loopNum) Then updateLoopNode(loopNum)
+        Next loopNum
 
         compactNode.Text = "Compact Panel"  ' remove 1/2dau from loop in compact panel text
 
@@ -549,6 +552,7 @@ Partial Public Class frmMain
             vaNodes(loopCount) = Nothing
             microDAUCount(loopCount) = 0
             mainsDAUCount(loopCount) = 0
+            loopArray(loopCount).force1km = False
             For deviceCount = 1 To deviceTypeCount
                 loopArray(loopCount).deviceQuantities(deviceCount) = 0
             Next deviceCount

@@ -101,6 +101,8 @@ Partial Public Class frmMain
             For loopMaster = 1 To 2
                 'Only add daus if the loop is fitted.
                 If loopFitted(loopMaster) = True Then
+                    ' A loop view without Voice has no VA Devices node, so its micro DAUs are lost.
+                    If VariablesPanel.vaNodes(loopMaster) Is Nothing Then microDAUCount(loopMaster) = 0
                     ' The micro DAUs are added from the highest index down to 1. A count of zero
                     ' adds nothing and leaves the VA node text unchanged.
                     For micCount = microDAUCount(loopMaster) To 1 Step -1

@@ -64,16 +64,16 @@ Public Class ConfigurationTests
         LoopCardTests.SetCount(1, "Mains Powered Distributed Amplifier Unit", 2)
     End Sub
 
-    Private Shared Function ConfigPath(name As String) As String
+    Friend Shared Function ConfigPath(name As String) As String
         Return configFolder & "\" & name
     End Function
 
-    Private Shared Sub Save(path As String)
+    Friend Shared Sub Save(path As String)
         Ui.OnFileDialog(path.Replace("\", "/"))
         Ui.Main.ZALBEFENSaveConfigurationToolStripMenuItem.PerformClick()
     End Sub
 
-    Private Shared Sub Open(path As String)
+    Friend Shared Sub Open(path As String)
         Ui.OnFileDialog(path.Replace("\", "/"))
         Ui.Main.ZALBEFENOpenConfigurationToolStripMenu.PerformClick()
     End Sub
@@ -101,6 +101,16 @@ Public Class ConfigurationTests
                    Assert.Equal(6, dauInfo(2, 1).volume)
                    Assert.True(Ui.Forms.loopOptions.CheckBoxVoice.Checked)
                    Assert.False(Ui.Main.AddBACnetCardToolStripMenuItem.Enabled)
+
+                   ' Hiding Voice saves and reopens the configuration without its Micro DAUs.
+                   Ui.Main.LoopSettingsToolStripMenuItem.PerformClick()
+                   Ui.Forms.loopOptions.CheckBoxVoice.Checked = False
+                   Ui.Answer("Yes")
+                   Ui.Forms.loopOptions.ButtonApply.PerformClick()
+                   Assert.StartsWith("Tree View Modification Warning", Ui.Boxes.Last())
+                   Assert.True(loopFitted(2))
+                   Assert.Equal(0, microDAUCount(1))
+                   Assert.Equal("Site", Ui.Main.txtSite.Text)
                End Sub)
     End Sub
 

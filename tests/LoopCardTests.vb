@@ -269,8 +269,9 @@ Public Class LoopCardTests
         Ui.Run(Sub()
                    Ui.Fresh()
                    Ui.Forms.loopOptions.CheckBox3x000Devices.Checked = True
-                   AddConfiguredEnLoop()
-                   Assert.Equal(2000US, loopArray(1).mk3LoopLength)
+                   AddConfiguredEnLoop(Sub(d) d.HScrollBarLoopLength.Value = 30)
+                   Dim path = ConfigurationTests.ConfigPath("1500m.cfg")
+                   ConfigurationTests.Save(path)
                    SetCount(1, "3X100 Multisensor Detector", 1)
                    Assert.Contains("Loop Maxmimum Length Changed: Loop 1 length has been limited to 1km by adding 3X000 devices", Ui.Boxes)
                    Assert.Equal(1000US, loopArray(1).mk3LoopLength)
@@ -287,6 +288,11 @@ Public Class LoopCardTests
                    Ui.Choose(Ui.Node("Loop 1"), Ui.Main.RemoveLoopCardToolStripMenuItem)
                    AddConfiguredEnLoop()
                    Assert.Equal(2000US, loopArray(1).mk3LoopLength)
+
+                   SetCount(1, "3X100 Multisensor Detector", 1)
+                   ConfigurationTests.Open(path)
+                   Assert.Equal(1500US, loopArray(1).mk3LoopLength)
+                   Assert.False(loopArray(1).force1km)
                End Sub)
     End Sub
 

@@ -2,7 +2,9 @@ Imports CompactZALBEFEN.VariablesPanel
 
 Public Class VoiceAlarmTests
 
+    ''' <summary>Shows Voice in the loop view, as on a new configuration Loop View Settings does, and adds the ACC.</summary>
     Friend Shared Sub AddAcc()
+        Ui.Forms.loopOptions.CheckBoxVoice.Checked = True
         Ui.Choose(Ui.Node("Compact Panel"), Ui.Main.AddAudioControllerCardToolStripMenuItem)
     End Sub
 
@@ -25,18 +27,21 @@ Public Class VoiceAlarmTests
         Ui.Run(Sub()
                    Ui.Fresh()
                    LoopCardTests.AddStandardLoop()
-                   AddAcc()
+                   ' While the loop view hides Voice, the loops get no VA Devices node.
+                   Ui.Choose(Ui.Node("Compact Panel"), Ui.Main.AddAudioControllerCardToolStripMenuItem)
                    Assert.Equal("ACC current: 30mA", Ui.Node("Audio controller card").ToolTipText)
-                   Assert.Same(vaNodes(1), Ui.Node("Loop 1").Nodes("VA Devices"))
-                   Assert.NotNull(vaNodes(1).Nodes("Mains Powered Distributed Amplifier Unit"))
+                   Assert.Null(vaNodes(1))
                    Assert.Equal("Quiescent current: 0.118A", Ui.Main.LabelQCurrent.Text)
-
-                   Ui.Forms.loopOptions.CheckBoxVoice.Checked = True
-                   LoopCardTests.AddStandardLoop()
-                   Assert.Same(vaNodes(2), Ui.Node("Loop 2").Nodes("VA Devices"))
-
                    AddAcc()
                    Assert.Equal({"Audio Controller Card: Only 1 ACC can be fitted per Compact panel "}, Ui.Boxes)
+
+                   Ui.Fresh()
+                   LoopCardTests.AddStandardLoop()
+                   AddAcc()
+                   Assert.Same(vaNodes(1), Ui.Node("Loop 1").Nodes("VA Devices"))
+                   Assert.NotNull(vaNodes(1).Nodes("Mains Powered Distributed Amplifier Unit"))
+                   LoopCardTests.AddStandardLoop()
+                   Assert.Same(vaNodes(2), Ui.Node("Loop 2").Nodes("VA Devices"))
                End Sub)
     End Sub
 
@@ -129,8 +134,10 @@ Public Class VoiceAlarmTests
                    LoopCardTests.AddStandardLoop()
                    AddAcc()
                    AddMicroDau(1)
-                   LoopCardTests.SetCount(1, "Mains Powered Distributed Amplifier Unit", 2)
-                   ' With Voice hidden, a loop added after the ACC has no VA Devices node.
+                   LoopCardTests.SetCount(1, "Mains Powered Distributed Amplifier Unit", 3)
+                   LoopCardTests.SetCount(1, "SQuad Multisensor Detector", 5)
+                   ' Voice unticked and Apply answered No: a loop added then has no VA Devices node.
+                   Ui.Forms.loopOptions.CheckBoxVoice.Checked = False
                    LoopCardTests.AddStandardLoop()
                    Assert.Null(vaNodes(2))
                    Ui.Answer("Yes")
@@ -140,8 +147,8 @@ Public Class VoiceAlarmTests
                    Assert.Empty(Ui.Main.TreeViewCompactSystem.Nodes.Find("VA Devices", True))
                    Assert.Equal(0, microDAUCount(1))
                    Assert.Equal(0.0, loopArray(1).deviceQuantities(LoopCardTests.DeviceId("Mains Powered Distributed Amplifier Unit")))
-                   Assert.Equal("Loop 1 Standard", Ui.Node("Loop 1").Text)
-                   Assert.Equal("Quiescent current: 0.130A", Ui.Main.LabelQCurrent.Text)
+                   Assert.Equal("Loop 1 Standard - 5 devices,  Standby current: 1.4mA,  Alarm current: 21mA", Ui.Node("Loop 1").Text)
+                   Assert.Equal("Quiescent current: 0.133A", Ui.Main.LabelQCurrent.Text)
                End Sub)
     End Sub
 
