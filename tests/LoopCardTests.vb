@@ -155,7 +155,6 @@ Public Class LoopCardTests
                    Assert.True(withLoop > quiescentCurrent)
 
                    ' A Micro DAU on a removed loop is not counted on the card next added in its slot.
-                   Ui.Forms.loopOptions.CheckBoxVoice.Checked = True
                    AddStandardLoop()
                    VoiceAlarmTests.AddAcc()
                    VoiceAlarmTests.AddMicroDau(1)
