@@ -226,17 +226,19 @@ Partial Public Class frmMain
                     reportFile.Write("Loop " & loopCount & vbNewLine)
                     ' Only children named "Micro DAU" are listed, numbered from 1 within each
                     ' loop. Their Tag must hold a DAUStructure.
-                    For Each microDAU As TreeNode In vaNodes(loopCount).Nodes
-                        If microDAU.Name = "Micro DAU" Then
-                            Dim DAU As DAUStructure = microDAU.Tag
-                            reportFile.Write(pack("Micro DAU " & microDAUCounter & ":", 20))
-                            reportFile.Write(pack("Speakers: " & DAU.speakerCount, 15))
-                            reportFile.Write(pack("Volume: " & DAU.volume, 15))
-                            reportFile.Write(DAU.current * 1000 & "mA")
-                            reportFile.Write(vbNewLine)
-                            microDAUCounter += 1
-                        End If
-                    Next
+                    If Not vaNodes(loopCount) Is Nothing Then
+                        For Each microDAU As TreeNode In vaNodes(loopCount).Nodes
+                            If microDAU.Name = "Micro DAU" Then
+                                Dim DAU As DAUStructure = microDAU.Tag
+                                reportFile.Write(pack("Micro DAU " & microDAUCounter & ":", 20))
+                                reportFile.Write(pack("Speakers: " & DAU.speakerCount, 15))
+                                reportFile.Write(pack("Volume: " & DAU.volume, 15))
+                                reportFile.Write(DAU.current * 1000 & "mA")
+                                reportFile.Write(vbNewLine)
+                                microDAUCounter += 1
+                            End If
+                        Next
+                    End If
                     reportFile.Write(vbNewLine)
                     reportFile.Write("See device list for other VA devices." & vbNewLine)
                 End If

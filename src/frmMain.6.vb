@@ -115,15 +115,17 @@ Partial Public Class frmMain
                         sw.Write(vbNewLine)
                         'the micro panel will only show if the loop is at least C or Standard
                         Dim node As TreeNode, DAU As VariablesPanel.DAUStructure
-                        For Each node In VariablesPanel.vaNodes(loop1).Nodes
-                            If node.Name = "Micro DAU" Then
-                                DAU = CType(node.Tag, VariablesPanel.DAUStructure)
-                                sw.Write(DAU.speakerCount)
-                                sw.Write(vbNewLine)
-                                sw.Write(DAU.volume)
-                                sw.Write(vbNewLine)
-                            End If
-                        Next
+                        If Not VariablesPanel.vaNodes(loop1) Is Nothing Then
+                            For Each node In VariablesPanel.vaNodes(loop1).Nodes
+                                If node.Name = "Micro DAU" Then
+                                    DAU = CType(node.Tag, VariablesPanel.DAUStructure)
+                                    sw.Write(DAU.speakerCount)
+                                    sw.Write(vbNewLine)
+                                    sw.Write(DAU.volume)
+                                    sw.Write(vbNewLine)
+                                End If
+                            Next
+                        End If
 
                     End If
                 End If

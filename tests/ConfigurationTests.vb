@@ -115,6 +115,36 @@ Public Class ConfigurationTests
     End Sub
 
     <Fact>
+    Public Sub LoopsWithoutVaNodesSaveReportAndShowVoiceAgain()
+        Ui.Run(Sub()
+                   Ui.Fresh()
+                   LoopCardTests.AddStandardLoop()
+                   Ui.Choose(Ui.Node("Compact Panel"), Ui.Main.AddAudioControllerCardToolStripMenuItem)
+                   Dim path = ConfigPath("no-va-node.cfg"), report = fullReportsFolder & "\no-va-node.txt"
+                   IO.File.Delete(path.Replace("\", "/"))
+                   IO.File.Delete(report.Replace("\", "/"))
+                   Save(path)
+                   Open(path)
+                   Assert.Empty(Ui.Boxes)
+                   Assert.True(loopFitted(1) And accFitted)
+                   Assert.Equal("Engineer", Ui.Main.TextBoxEngineer.Text)
+                   Ui.OnFileDialog(report.Replace("\", "/"))
+                   Ui.Main.ZALBEFENGenerateFullToolStripMenuItem.PerformClick()
+                   Dim text = IO.File.ReadAllText(report.Replace("\", "/"))
+                   Assert.Contains("Compact VA Consumptions", text)
+                   Assert.Contains("Loop 1" & vbNewLine & vbNewLine & "See device list for other VA devices.", text)
+
+                   Ui.Main.LoopSettingsToolStripMenuItem.PerformClick()
+                   Ui.Forms.loopOptions.CheckBoxVoice.Checked = True
+                   Ui.Answer("Yes")
+                   Ui.Forms.loopOptions.ButtonApply.PerformClick()
+                   Assert.StartsWith("Tree View Modification Warning", Ui.Boxes.Last())
+                   Assert.Equal("0  -  VA Devices", vaNodes(1).Text)
+                   Assert.False(IO.File.Exists(ConfigPath("NS123456.cfg").Replace("\", "/")))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub FileLayoutReadsBackLineForLine()
         Ui.Run(Sub()
                    Ui.Fresh()
