@@ -2,6 +2,9 @@ Class DialogLoopConfigure
     Dim profile As loopProfile
     Dim loopId As UInt16
     Dim dialogLoopStructure As loopStructure
+    ' Scroll bar positions are offset by this many intervals from lengths, so position 1 is the
+    ' profile's minimum length.
+    Dim lengthIndex As UInt16
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         ' Once set, reopening this loop places the scroll bar at its stored length instead of at
@@ -97,10 +100,10 @@ Class DialogLoopConfigure
             ' with a stored length starts at the profile maximum.
             If dialogLoopStructure.mk3LoopLength <> 0 Then
                 If loopArray(aloopId).mk3LoopConfigured Then
-                    ' For example, 500 m with a 50 m interval gives position 10.
-                    HScrollBarLoopLength.Value = CSng(dialogLoopStructure.mk3LoopLength / profile.lengthInterval)
+                    ' For example, 500 m with a 50 m interval and a 50 m minimum gives position 10.
+                    HScrollBarLoopLength.Value = CSng((dialogLoopStructure.mk3LoopLength / profile.lengthInterval) - lengthIndex)
                 Else
-                    HScrollBarLoopLength.Value = CSng((profile.maxLength / profile.lengthInterval))
+                    HScrollBarLoopLength.Value = CSng(((profile.maxLength / profile.lengthInterval) - lengthIndex))
                 End If
             End If
         End If
@@ -186,7 +189,6 @@ Class DialogLoopConfigure
     End Function
 
     Private Sub constructHScrollBar()
-        Dim lengthIndex As UInt16
         ' minLength must be at least lengthInterval, otherwise the UInt16 conversion overflows.
         ' For example, with min 100, interval 50 and max 2000, the offset is 1 and the range is
         ' 1..39.
@@ -209,9 +211,9 @@ Class DialogLoopConfigure
     End Sub
 
     Private Sub HScrollValueChange(ByVal value As Integer)
-        ' For example, position 10 × 50 m gives 500 m.
-        dialogLoopStructure.mk3LoopLength = CSng((HScrollBarLoopLength.Value * profile.lengthInterval))  'hence is the lengthIndex removed
-        LabelLoopLength.Text = "Loop length: " & (HScrollBarLoopLength.Value * profile.lengthInterval) & "m"
+        ' For example, position 10 × 50 m gives 500 m with a 50 m minimum, 550 m with a 100 m one.
+        dialogLoopStructure.mk3LoopLength = CSng(((HScrollBarLoopLength.Value + lengthIndex) * profile.lengthInterval))
+        LabelLoopLength.Text = "Loop length: " & ((HScrollBarLoopLength.Value + lengthIndex) * profile.lengthInterval) & "m"
     End Sub
 
     Private Sub ButtonTopologyHelp_Click(sender As Object, e As EventArgs) Handles ButtonTopologyHelp.Click

@@ -48,6 +48,8 @@ Module ReadLoopProfiles
                 Dim parsetext As New FileIO.TextFieldParser(profileFile)
                 parsetext.TextFieldType = FileIO.FieldType.Delimited
                 parsetext.SetDelimiters(",")
+                ' Comment lines are the parser's to skip, so comments after the table end the data.
+                parsetext.CommentTokens = New String() {"#", "'"}
 
                 Do While Not parsetext.EndOfData
                     Dim lineItems() As String
@@ -152,6 +154,7 @@ Module ReadLoopProfiles
                     End Try
 
                 Loop
+                parsetext.Close()
             End If
         Next
 	End Sub
@@ -188,9 +191,10 @@ Module ReadLoopProfiles
 
 		Do
 			' Walks up the length grid to the first table length at or above the loop length, e.g.
-			' min 100, interval 50, length 170 stops at 200 with lengthIndex 2.
+			' min 100, interval 50, length 170 stops at 200 with lengthIndex 2. A loop longer than
+			' the table stops at its last length, as a current above it reads its last row.
 			lengthTable = currentProfile.minLength + (lengthIndex * currentProfile.lengthInterval)
-			If loopLength <= lengthTable Then
+			If loopLength <= lengthTable Or lengthTable >= currentProfile.maxLength Then
 				lengthFound = True
 				Exit Do
 			Else

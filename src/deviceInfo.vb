@@ -64,7 +64,7 @@ Public Class deviceInfo
         Else
             daunode = currentNode.Tag
             lblproduct.Text = currentNode.Name
-            lblClassification.Text = deviceClassificationStrings(deviceArray(node.deviceId).deviceClass)
+            lblClassification.Text = deviceClassificationStrings(deviceClassification.VOICE)
             lblQuiescentCurrent.Text = "1500" & "uA"
             ' The value is truncated to whole milliamps, e.g. 0.0456 gives "45mA".
             lblAlarmCurrent.Text = Int(daunode.current * 1000) & "mA"

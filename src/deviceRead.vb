@@ -149,6 +149,7 @@ Module deviceRead
                             MsgBox("File problem - " & Path & " badly formed fields", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Problem Reading Device File")
                         End Try
                     End While
+                    MyReader.Close()
                 Catch ex As Exception
                     MsgBox("File problem - " & Path, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Problem Reading Device File")
                 End Try
@@ -260,6 +261,7 @@ Module deviceRead
                         MsgBox("Line " & ex.Message & "is not valid and will be skipped.")
                     End Try
                 End While
+                MyReader.Close()
             End If
         Next
         Return files.Length
@@ -315,6 +317,7 @@ Module deviceRead
                 MsgBox("Line " & ex.Message & "is not valid and will be skipped.")
             End Try
         End While
+        MyReader.Close()
 
     End Sub
 
@@ -362,6 +365,7 @@ Module deviceRead
                 MsgBox("Line " & ex.Message & "is not valid and will be skipped.")
             End Try
         End While
+        MyReader.Close()
 
     End Sub
 
@@ -413,6 +417,7 @@ Module deviceRead
                 MsgBox("Line " & ex.Message & "is not valid and will be skipped.")
             End Try
         End While
+        MyReader.Close()
 
     End Sub
 

@@ -132,7 +132,7 @@ Public Class loopOptions
             ButtonSaveDefaults.Enabled = False
             MsgBox("Treeview settings saved", MsgBoxStyle.OkOnly Or MsgBoxStyle.Information, "Treeview Management")
         Catch ex As Exception
-            ' do nothing
+            MsgBox("Treeview settings not saved - " & ex.Message, MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation, "Treeview Management")
         End Try
     End Sub
 
@@ -173,7 +173,7 @@ Public Class loopOptions
     ''' <summary>
     ''' RadioButtonTiered is not listed because RadioButtonFlat changes whenever it does.
     ''' </summary>
-    Private Sub CheckBoxS3Devices_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxS4pt23Devices.CheckedChanged, CheckBoxS4Devices.CheckedChanged, CheckBoxS4Interfaces.CheckedChanged, CheckBoxS3Devices.CheckedChanged, CheckBox3x00Devices.CheckedChanged, CheckBox3x00Interfaces.CheckedChanged, CheckBox3x000Interfaces.CheckedChanged, CheckBox3x000Devices.CheckedChanged, CheckBoxHighPower.CheckedChanged, CheckBoxMediumPower.CheckedChanged, CheckBoxLowPower.CheckedChanged, CheckBoxStandardPower.CheckedChanged, CheckBoxVoice.CheckedChanged, CheckBoxNonTurbo.CheckedChanged, CheckBoxTurbo.CheckedChanged, RadioButtonFlat.CheckedChanged
+    Private Sub CheckBoxS3Devices_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxS4pt23Devices.CheckedChanged, CheckBoxS3pt23Devices.CheckedChanged, CheckBoxS4Devices.CheckedChanged, CheckBoxS4Interfaces.CheckedChanged, CheckBoxS3Devices.CheckedChanged, CheckBox3x00Devices.CheckedChanged, CheckBox3x00Interfaces.CheckedChanged, CheckBox3x000Interfaces.CheckedChanged, CheckBox3x000Devices.CheckedChanged, CheckBoxHighPower.CheckedChanged, CheckBoxMediumPower.CheckedChanged, CheckBoxLowPower.CheckedChanged, CheckBoxStandardPower.CheckedChanged, CheckBoxVoice.CheckedChanged, CheckBoxNonTurbo.CheckedChanged, CheckBoxTurbo.CheckedChanged, RadioButtonFlat.CheckedChanged
         ButtonSaveDefaults.Enabled = True
     End Sub
 End Class

@@ -41,6 +41,23 @@ Public Class LoopCardTests
         Return labels
     End Function
 
+    ''' <summary>
+    ''' Rewrites one shipped profile file, reads the profiles again as the program does at start, runs
+    ''' the action, then puts the file back.
+    ''' </summary>
+    Friend Shared Sub WithProfile(name As String, change As Func(Of String, String), action As Action)
+        Dim path = IO.Path.Combine(Application.StartupPath, "Profiles", name)
+        Dim original = IO.File.ReadAllText(path)
+        Try
+            IO.File.WriteAllText(path, change(original))
+            ReadLoopProfiles.readProfiles()
+            action()
+        Finally
+            IO.File.WriteAllText(path, original)
+            ReadLoopProfiles.readProfiles()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub AddStandardLoopCard()
         Ui.Run(Sub()
@@ -91,6 +108,23 @@ Public Class LoopCardTests
                    Ui.Main.TreeViewCompactSystem.SelectedNode = Ui.Node("Loop 1").Nodes("Info")
                    Ui.Main.ConfigureLoopToolStripMenuItem.PerformClick()
                    Assert.Equal("TrueLoop length: 500m", seen)
+
+                   ' A profile starting at 100m: positions 1 to 39 stand for 100m to 2000m.
+                   WithProfile("profile_1_5mm_lumped_enhanced.txt", Function(t) t.Replace(vbLf & "50" & vbLf & "2000" & vbLf, vbLf & "100" & vbLf & "2000" & vbLf),
+                               Sub()
+                                   Ui.Fresh()
+                                   AddConfiguredEnLoop()
+                                   Assert.Equal("Cable: 1.5mm² x 2000m.  Topology: Lumped.  Mode: Enhanced.", Ui.Node("Loop 1").Nodes("Info").Text)
+                                   AddConfiguredEnLoop(Sub(d) d.HScrollBarLoopLength.Value = 10)
+                                   Assert.Equal(550US, loopArray(2).mk3LoopLength)
+                                   Ui.OnDialog(Of DialogLoopConfigure)(Sub(d)
+                                                                           seen = d.HScrollBarLoopLength.Maximum & d.LabelLoopLength.Text
+                                                                           d.OK_Button.PerformClick()
+                                                                       End Sub)
+                                   Ui.Choose(Ui.Node("Loop 2").Nodes("Info"), Ui.Main.ConfigureLoopToolStripMenuItem)
+                                   Assert.Equal("39Loop length: 550m", seen)
+                                   Assert.Equal(550US, loopArray(2).mk3LoopLength)
+                               End Sub)
                End Sub)
     End Sub
 
@@ -135,6 +169,11 @@ Public Class LoopCardTests
                    Assert.Equal("10", info.lblmaximum.Text)
                    info.OK_Button.PerformClick()
                    Assert.False(info.Visible)
+
+                   VoiceAlarmTests.AddAcc()
+                   info.showDevice(VoiceAlarmTests.AddMicroDau(1))
+                   Assert.Equal("Voice", info.lblClassification.Text)
+                   info.OK_Button.PerformClick()
                End Sub)
     End Sub
 
@@ -192,6 +231,14 @@ Public Class LoopCardTests
                    Assert.Equal(79US, ReadLoopProfiles.getMaxBreakerCount(profile, 300, 0.95))
                    Assert.Equal(200US, ReadLoopProfiles.getMaxBreakerCount(profile, 0, 0))
                    Assert.Equal(0US, ReadLoopProfiles.getMaxBreakerCount(profile, 2000, 0.2))
+                   ' Beyond the longest length the last column holds, as the last row does beyond the highest current.
+                   Assert.Equal(200US, ReadLoopProfiles.getMaxBreakerCount(profile, 2500, 0.15))
+                   Assert.Equal(0US, ReadLoopProfiles.getMaxBreakerCount(profile, 2500, 0.95))
+
+                   ' Comment lines after the table end the file.
+                   WithProfile("profile_1_5mm_lumped_enhanced.txt", Function(t) t & "# end of table" & vbLf,
+                               Sub() Assert.True(ReadLoopProfiles.findProfile(mk3LoopCableCSA.MK3_LOOP_CSA_1_5MM, mk3LoopLoadTopology.MK3_LOOP_LOAD_LUMPED, mk3LoopModeOfOperation.LOOP_MODE_ENHANCED, profile)))
+                   Assert.Empty(Ui.Boxes)
                End Sub)
     End Sub
 

@@ -58,6 +58,8 @@ Public Class MenuTests
                        options.ButtonSaveDefaults.PerformClick()
                        Assert.Equal("Treeview Management: Treeview settings saved", Ui.Boxes.Last())
                        Assert.True(IO.File.Exists(defaults))
+                       options.CheckBoxS3pt23Devices.Checked = False
+                       Assert.True(options.ButtonSaveDefaults.Enabled)
                        options.ButtonDefaults.PerformClick()
                        Assert.True(options.CheckBoxS3Devices.Checked)
                        Assert.True(options.RadioButtonTiered.Checked)
