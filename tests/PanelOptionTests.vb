@@ -2,11 +2,12 @@ Imports CompactZALBEFEN.VariablesPanel
 
 Public Class PanelOptionTests
 
+    ''' <summary>Double-clicks the node; Nothing double-clicks the empty space below the nodes, leaving the selection as it is.</summary>
     Private Shared Sub DoubleClick(target As TreeNode)
         Dim tree = Ui.Main.TreeViewCompactSystem
         tree.ExpandAll()
-        tree.SelectedNode = target
-        Dim spot = New MouseEventArgs(MouseButtons.Left, 2, target.Bounds.X + 5, target.Bounds.Y + target.Bounds.Height \ 2, 0)
+        If target IsNot Nothing Then tree.SelectedNode = target
+        Dim spot = If(target Is Nothing, New MouseEventArgs(MouseButtons.Left, 2, 5, tree.ClientSize.Height - 5, 0), New MouseEventArgs(MouseButtons.Left, 2, target.Bounds.X + 5, target.Bounds.Y + target.Bounds.Height \ 2, 0))
         GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tree, {spot})
     End Sub
 
@@ -107,6 +108,8 @@ Public Class PanelOptionTests
                                            End Sub)
                    DoubleClick(Ui.Node("Master Alarms").Nodes(1))
                    Assert.Equal("Circuit 2: 0mA", Ui.Node("Master Alarms").Nodes(1).Text)
+                   ' With the circuit still selected, a double-click on empty space opens no dialog.
+                   DoubleClick(Nothing)
                    Assert.Equal("Master alarms total current: 109mA", Ui.Node("Master Alarms").ToolTipText)
                End Sub)
     End Sub
