@@ -199,7 +199,6 @@ Module ReadLoopProfiles
 				Exit Do
 			Else
 				lengthIndex = lengthIndex + 1
-				If lengthTable >= currentProfile.maxLength Then Exit Do
 			End If
 		Loop
 
