@@ -1,3 +1,0 @@
-Public Partial Class TopologyHelp
-
-End Class
