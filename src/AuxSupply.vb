@@ -93,7 +93,7 @@ Public Class AuxSupply
         aQuiescentCurrent = getCurrentQuiescentCurrent()
 
         ' The whole-value step clamps at 200 and never wraps, unlike the digit wheels.
-        If aQuiescentCurrent <> 200 Then
+        If aQuiescentCurrent <> AUX_SUPPLY_MAX_CURRENT_MA Then
             aQuiescentCurrent += 1
         End If
 
@@ -172,7 +172,7 @@ Public Class AuxSupply
         ' The three wheels can together show up to 299, so any step that takes the total past 200
         ' puts back only this wheel's old text. For example, at 200 a units step up would give
         ' 201, so units goes back to "0".
-        If aQuiescentCurrent > 200 Then
+        If aQuiescentCurrent > AUX_SUPPLY_MAX_CURRENT_MA Then
             aTextBox.Text = originalText
         End If
 
@@ -220,7 +220,7 @@ Public Class AuxSupply
         'Get the current alarm current set by the AUX supply
         aQuiescentCurrent = getCurrentAlarmCurrent()
 
-        If aQuiescentCurrent > 200 Then
+        If aQuiescentCurrent > AUX_SUPPLY_MAX_CURRENT_MA Then
             aTextBox.Text = originalText
         End If
 
@@ -284,7 +284,7 @@ Public Class AuxSupply
         auxAlarmCurrent = getCurrentAlarmCurrent()
 
         'increment
-        If auxAlarmCurrent <> 200 Then
+        If auxAlarmCurrent <> AUX_SUPPLY_MAX_CURRENT_MA Then
             auxAlarmCurrent += 1
         End If
 
@@ -328,10 +328,10 @@ Public Class AuxSupply
         displayAlarmSettings(CUShort(VariablesPanel.AuxSupplyAlarmCurrent * 1000))
 
         'determine maximum values for wheels
-        determineWheelMaximums(200)
+        determineWheelMaximums(AUX_SUPPLY_MAX_CURRENT_MA)
 
-        GroupBoxQCurrent.Text = "Quiescent current (max " & 200 & "mA)"
-        GroupBoxACurrent.Text = "Alarm current (max " & 200 & "mA)"
+        GroupBoxQCurrent.Text = "Quiescent current (max " & AUX_SUPPLY_MAX_CURRENT_MA & "mA)"
+        GroupBoxACurrent.Text = "Alarm current (max " & AUX_SUPPLY_MAX_CURRENT_MA & "mA)"
 
     End Sub
 

@@ -19,24 +19,24 @@ Module Calc
         quiescentSystemCurrent = 0
 
         'Calculate System Current Draw 45mA
-        quiescentSystemCurrent += 0.045 'Body Current Draw
-        If accFitted Then quiescentSystemCurrent += 0.03 'ACC Current Draw
+        quiescentSystemCurrent += mainControlBoardCurrent 'Body Current Draw
+        If accFitted Then quiescentSystemCurrent += audioControllerCardCurrent 'ACC Current Draw
 
-        quiescentSystemCurrent += 0.037 * loopCountMk2 'Mk2 ACE Loop
-        quiescentSystemCurrent += 0.012 * loopCountMk3 'Mk3 ACE Loop
+        quiescentSystemCurrent += loopCardCurrentMk2 * loopCountMk2 'Mk2 ACE Loop
+        quiescentSystemCurrent += loopCardCurrentMk3 * loopCountMk3 'Mk3 ACE Loop
 
-        quiescentSystemCurrent += copperNetworkCount * 0.043
-        quiescentSystemCurrent += fibreNetworkCount * 0.022
-        quiescentSystemCurrent += 0.04 * repeatCount
+        quiescentSystemCurrent += copperNetworkCount * copperNetworkCardCurrent
+        quiescentSystemCurrent += fibreNetworkCount * fibreNetworkCardCurrent
+        quiescentSystemCurrent += rs485Current * repeatCount
 
-        If BACnetFitted Then quiescentSystemCurrent += 0.235
+        If BACnetFitted Then quiescentSystemCurrent += BACNET_CARD_CURRENT
         'Auxilary Supply
         If AuxSupplyFitted Then quiescentSystemCurrent += AuxSupplyQuiescentCurrent
 
         quiescentCurrent += quiescentSystemCurrent
 
         'Loop by loop calculation (device count * qPower -> load -> milliwatt )
-        For loopId = 1 To 2
+        For loopId = 1 To MAX_LOOP_CARD_COUNT
             If loopFitted(loopId) Then
                 'Quiescent loop
                 loopArray(loopId).quiescentCurrent = 0
@@ -57,8 +57,8 @@ Module Calc
                     For Each cofnode In vaNodes(loopId).Nodes
                         If cofnode.Name = "Micro DAU" Then
                             'Micro DAU current draw
-                            quiescentCurrent += 0.0015
-                            loopArray(loopId).quiescentCurrent += 0.0015
+                            quiescentCurrent += uDAUQuiescentCurrent
+                            loopArray(loopId).quiescentCurrent += uDAUQuiescentCurrent
                         End If
                     Next
                 End If
@@ -67,16 +67,16 @@ Module Calc
                 loopArray(loopId).quiescentCurrentFromLoop = loopArray(loopId).quiescentCurrent
 
                 'Extra - Remove PSU Draw
-                tempLoopQuiescent = loopArray(loopId).quiescentCurrent * 36.0
+                tempLoopQuiescent = loopArray(loopId).quiescentCurrent * loop_voltage_quiescent
                 'Adjust for PSU Switching
-                tempLoopQuiescent += 0.1032
-                tempLoopQuiescent /= 0.835
+                tempLoopQuiescent += loop_efficiency_offset
+                tempLoopQuiescent /= loop_efficiency_factor_quiescent
                 'Adjust for Loop Voltage Draw 33/36V
-                tempLoopQuiescent /= 0.927
+                tempLoopQuiescent /= forty_vrail_efficiency
                 ' Example: 0.1 A on the loop gives 3.6 + 0.1032 = 3.7032, then / 0.835 = 4.435, /
                 ' 0.927 = 4.784, / 24 = 0.199 A. The raw value was copied to
                 ' quiescentCurrentFromLoop above, so this overwrite must stay after that copy.
-                loopArray(loopId).quiescentCurrent = tempLoopQuiescent / 24.0
+                loopArray(loopId).quiescentCurrent = tempLoopQuiescent / battery_nominal_voltage
 
                 'Accumulate total quiescent for entire ZALBEFEN
                 quiescentCurrent += loopArray(loopId).quiescentCurrent
@@ -85,7 +85,7 @@ Module Calc
 
         ' quiescentCurrent also takes the Micro DAU additions made inside the loop, so it is only
         ' final here.
-        frmMain.LabelQWatts.Text = Format(quiescentCurrent * 24.0, "Quiescent:  0.000W")
+        frmMain.LabelQWatts.Text = Format(quiescentCurrent * battery_nominal_voltage, "Quiescent:  0.000W")
         frmMain.LabelQCurrent.Text = "Quiescent current: " & Format(quiescentCurrent, "0.000A")
     End Sub
     'Total Alarm Current
@@ -98,23 +98,23 @@ Module Calc
         alarmSystemCurrent = 0
 
         'Calculate System Current Draw 45mA
-        alarmSystemCurrent += 0.045 'Body Current Draw
+        alarmSystemCurrent += mainControlBoardCurrent 'Body Current Draw
         If accFitted Then
-            alarmSystemCurrent += 0.03 'ACC Current Draw
+            alarmSystemCurrent += audioControllerCardCurrent 'ACC Current Draw
         End If
 
-        alarmSystemCurrent += 0.037 * loopCountMk2 'Mk2 Ace Loop
-        alarmSystemCurrent += 0.012 * loopCountMk3 'Mk3 Ace Loop
-        alarmSystemCurrent += copperNetworkCount * 0.043
-        alarmSystemCurrent += fibreNetworkCount * 0.022
-        alarmSystemCurrent += 0.04 * repeatCount
+        alarmSystemCurrent += loopCardCurrentMk2 * loopCountMk2 'Mk2 Ace Loop
+        alarmSystemCurrent += loopCardCurrentMk3 * loopCountMk3 'Mk3 Ace Loop
+        alarmSystemCurrent += copperNetworkCount * copperNetworkCardCurrent
+        alarmSystemCurrent += fibreNetworkCount * fibreNetworkCardCurrent
+        alarmSystemCurrent += rs485Current * repeatCount
         ' masterAlarmCurrents are in milliamps. The quiescent total does not include them.
         alarmSystemCurrent += masterAlarmCurrents(1) / 1000
         alarmSystemCurrent += masterAlarmCurrents(2) / 1000
-        alarmSystemCurrent += 0.011 'Loop Interfaces
-        alarmSystemCurrent += 0.011 * repeatCount 'Loop Interfaces
+        alarmSystemCurrent += backlightCurrent 'Loop Interfaces
+        alarmSystemCurrent += rs485BacklightCurrent * repeatCount 'Loop Interfaces
         If BACnetFitted Then
-            alarmSystemCurrent += 0.235
+            alarmSystemCurrent += BACNET_CARD_CURRENT
         End If
         'Auxilary Supply
         If AuxSupplyFitted Then alarmSystemCurrent += AuxSupplyAlarmCurrent
@@ -122,7 +122,7 @@ Module Calc
         alarmCurrent += alarmSystemCurrent 'add count to total
 
         'Loop by loop calculation (device count * aPower -> load -> milliwatt )
-        For loopId = 1 To 2
+        For loopId = 1 To MAX_LOOP_CARD_COUNT
             If loopFitted(loopId) Then
                 calculateLoopAlarmCurrent(loopId)
                 alarmCurrent += loopArray(loopId).alarmCurrent
@@ -131,10 +131,10 @@ Module Calc
 
         ' Alarm power uses 22 rather than 24, which matches the divisor in
         ' calculateLoopAlarmCurrent.
-        frmMain.LabelAWatts.Text = Format(alarmCurrent * 22.0, "Alarm:         0.000W")
+        frmMain.LabelAWatts.Text = Format(alarmCurrent * battery_final_voltage, "Alarm:         0.000W")
         frmMain.LabelACurrent.Text = "Alarm current:        " & Format(alarmCurrent, "0.000A")
         'Overload Check
-        If alarmCurrent > 3.15 Then
+        If alarmCurrent > maxCompactPanelCurrent Then
             'Change display
             frmMain.LabelACurrent.ForeColor = Color.Red
             ' The limit is 3.15 A of total alarm current. The message box shows on every call
@@ -143,7 +143,7 @@ Module Calc
             'Warnings
             warningText = "System overloaded. Please reduce loading." & vbCrLf
             warningText += "(Alarm load " & Format(alarmCurrent, "0.00A. ")
-            warningText += "Maximum load " & 3.15 & "A.)"
+            warningText += "Maximum load " & maxCompactPanelCurrent & "A.)"
             MsgBox(warningText, MsgBoxStyle.Information, "System Overloaded")
             'Change state
             panelOverloaded = True
@@ -214,14 +214,14 @@ Module Calc
         'Extra - Remove PSU Draw
         tempLoad = loopArray(loopId).alarmCurrent * 36.0
         'Adjust for PSU Switching
-        tempLoad += 0.1032
+        tempLoad += loop_efficiency_offset
         ' Alarm uses 0.747 where quiescent uses 0.835, and the result is divided by 22 below.
         ' Example: 0.1 A on the loop gives 3.7032 / 0.747 / 0.927 / 22 = 0.243 A.
-        tempLoad /= 0.747
+        tempLoad /= loop_efficiency_factor_alarm
         'Adjust for Loop Voltage Draw 33/36V
-        tempLoad /= 0.927
+        tempLoad /= forty_vrail_efficiency
         'Totals
-        loopArray(loopId).alarmCurrent = tempLoad / 22
+        loopArray(loopId).alarmCurrent = tempLoad / battery_final_voltage
     End Sub
     'Used to check the loop still meets spec
     Public Function checkLoopCurrent(ByVal loopId As Integer) As Boolean
@@ -308,7 +308,7 @@ Module Calc
     'Total Standby
     Public Sub calcStandby()
         'Standby time calculations
-        batteryStandby = batterySubCalc(quiescentCurrent, alarmCurrent, 12, alarmTime)
+        batteryStandby = batterySubCalc(quiescentCurrent, alarmCurrent, batteryCapacityAh, alarmTime)
 
         'Standby label & text change
         frmMain.LabelStandby.Text = convertTime(batteryStandby) + " (inc " + CStr(alarmTime * 60) + "mins of alarm)"
@@ -372,10 +372,10 @@ Module Calc
 
         ' The derate drops 0.01 for each 0.1 A, or part of one, above 0.6 A, so 0.85 A gives 0.97.
         ' At 0.6 A or less it stays exactly 1, which callers test with =.
-        x = alarm_current_temp - 0.6
+        x = alarm_current_temp - battery_current_breakpoint
         Do While x > 0
             alarm_derate = alarm_derate - 0.01
-            x -= 0.1
+            x -= battery_current_interval
         Loop
 
         get_alarm_derate = alarm_derate
@@ -396,7 +396,7 @@ Module Calc
         ' Only 80% of battery_capacity is counted as usable. Example: 12 Ah, 0.5 A alarm for 0.5 h
         ' and 0.2 A quiescent give (9.6 - 0.25) / 0.2 = 46.75 h. A zero quiescent current gives
         ' Infinity or NaN, not an error.
-        temporary = ((battery_capacity * 0.8) - (alarm_current * alarm_time))
+        temporary = ((battery_capacity * derate_percentage) - (alarm_current * alarm_time))
         temporary_2 = temporary / quiescent_current
 
         If (alarm_derate = 1) Or (alarm_time = 0) Then
@@ -409,7 +409,7 @@ Module Calc
 
             temporary_3 = 1 - ((1 - alarm_derate) * standbytimeborder)
 
-            temporary = ((battery_capacity * temporary_3) * 0.8) - (alarm_current * alarm_time)
+            temporary = ((battery_capacity * temporary_3) * derate_percentage) - (alarm_current * alarm_time)
             temporary_2 = temporary / quiescent_current
 
             ' Negative standby, when alarm use exceeds usable capacity, is returned as 0 in this
@@ -436,13 +436,13 @@ Module Calc
         'Alarm Current Derating Factor
         If alarm_derate = 1 Then
             'No Derating
-            battery30 = ((72 * quiescent_current) + (alarm_current * alarm_time)) / 0.8
+            battery30 = ((72 * quiescent_current) + (alarm_current * alarm_time)) / derate_percentage
         Else
             temporary_2 = alarm_time / 72
 
             temporary_3 = (1 - ((1 - alarm_derate) * temporary_2))
 
-            battery30 = ((72 * quiescent_current) + (alarm_current * alarm_time)) / (0.8 * temporary_3)
+            battery30 = ((72 * quiescent_current) + (alarm_current * alarm_time)) / (derate_percentage * temporary_3)
         End If
 
     End Function
@@ -458,13 +458,13 @@ Module Calc
         'Alarm Current Derating Factor
         If alarm_derate = 1 Then
             'No Derating
-            battery24 = ((24 * quiescent_current) + (alarm_current * alarm_time)) / 0.8
+            battery24 = ((24 * quiescent_current) + (alarm_current * alarm_time)) / derate_percentage
         Else
             temporary_2 = alarm_time / 24
 
             temporary_3 = (1 - ((1 - alarm_derate) * temporary_2))
 
-            battery24 = ((24 * quiescent_current) + (alarm_current * alarm_time)) / (0.8 * temporary_3)
+            battery24 = ((24 * quiescent_current) + (alarm_current * alarm_time)) / (derate_percentage * temporary_3)
         End If
 
     End Function
@@ -584,7 +584,7 @@ Module Calc
 
         currentTotal = 0
 
-        For loopId = 1 To 2
+        For loopId = 1 To MAX_LOOP_CARD_COUNT
             If loopFitted(loopId) Then
                 ' alarmCurrentFromLoop is the raw loop value and is set only by
                 ' calculateLoopAlarmCurrent, so that must have run first.
@@ -598,11 +598,11 @@ Module Calc
 
         ' Every amp of master and aux alarm load takes 0.52 A off the 1.2 A loop budget, so 500 mA
         ' gives 1.2 - 0.26 = 0.94 A. The shared field is updated even when no message is shown.
-        maxPSULoopLoading = 1.2 - (((masterLoad / 1000) * 0.52))
+        maxPSULoopLoading = maxCompactPSULoopCurrent - (((masterLoad / 1000) * 0.52))
 
         If messageBoxFlag = True Then
             If currentTotal > maxPSULoopLoading Then
-                MsgBox("Please revise loop loading, master alarm load or aux supply load (if in use)", MsgBoxStyle.Critical, "Compact PSU Overloaded (max " + CStr(1.2) + "A)")
+                MsgBox("Please revise loop loading, master alarm load or aux supply load (if in use)", MsgBoxStyle.Critical, "Compact PSU Overloaded (max " + CStr(maxCompactPSULoopCurrent) + "A)")
             End If
         End If
 

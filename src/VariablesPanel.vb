@@ -71,7 +71,7 @@ Module VariablesPanel
     ''' <summary>
     ''' 400 × 0.000001 = 0.0004 A, so one load unit is 0.4 mA. Keep this in step with loadUnit.
     ''' </summary>
-    Public Const loadUnitCurrent As Double = 400.0 * 0.000001 ' Current that the RCC presents.
+    Public Const loadUnitCurrent As Double = loadUnit * 0.000001 ' Current that the RCC presents.
 
     Public deviceArray() As deviceStructure
 

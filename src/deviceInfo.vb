@@ -46,7 +46,7 @@ Public Class deviceInfo
                 Dim maximum As Integer = Int(loopArray(node.loopId).loopMaxAlarmCurrent / (deviceArray(node.deviceId).alarmCurrent / 1000000.0))
 
                 ''Perform a hard test to see if the value is within reason.
-                If maximum > 200 Then maximum = 200
+                If maximum > LOOP_CARD_DEVICE_LIMIT Then maximum = LOOP_CARD_DEVICE_LIMIT
                 ' alarmCurrent is in microamps and is converted to amps before dividing, e.g. a
                 ' 0.5 loop budget / (4000 / 1000000) = 125 devices.
                 lblmaximum.Text = maximum

@@ -16,7 +16,7 @@ Public Class formUDAU
         ' Index 0 to 9 maps to a speaker count of 1 to 10.
         udauTemp.speakerCount = Val(cmbSpeakers.SelectedIndex) + 1
         udauTemp.volume = CInt(Val(cmbVolume.SelectedIndex))
-        udauTemp.current = VariablesPanel.udau_current_profile(CInt(udauTemp.speakerCount - 1), udauTemp.volume) * 0.674
+        udauTemp.current = VariablesPanel.udau_current_profile(CInt(udauTemp.speakerCount - 1), udauTemp.volume) * udau_derate
 
         dauNode.Tag = udauTemp
 

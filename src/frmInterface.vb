@@ -124,8 +124,8 @@ Public Class frmInterface
         interfaceNode.Tag = treeNodeData
 
         'Populate site and contractor name textboxes
-        txtSite.Text = "Mandatory, please set this field"
-        txtContractor.Text = "Mandatory, please set this field"
+        txtSite.Text = siteString
+        txtContractor.Text = siteString
     End Sub
 
     ''' <summary>
@@ -458,7 +458,7 @@ Public Class frmInterface
         Else
             ' The bar shows standby hours as a share of 72. Example: 36 hours gives 50.
             ProgressBarStandby.Value = (batteryAHRequirements / THREE_DAY_TIME) * 100.0
-            If batteryAHRequirements < 24 Then
+            If batteryAHRequirements < BS5839PART1_TIME Then
                 ProgressBarStandby.ForeColor = Drawing.Color.Red
                 lblStandby.ForeColor = Drawing.Color.Red
                 ToolTip1.SetToolTip(ProgressBarStandby, "Fails to meet EN54 part 14 and BS5839 part 1 requirements")
@@ -697,7 +697,7 @@ Public Class frmInterface
         Report = New StreamWriter(filename)
 
         Report.Write(Application.CompanyName + vbNewLine)
-        Report.Write("Vigilon Compact Battery Standby & Loop Load Calculator" & vbNewLine)
+        Report.Write(appTitle & vbNewLine)
         Report.Write("Version: " + Application.ProductVersion + vbNewLine)
         Report.Write(vbNewLine)
         Report.Write("----------------------------------------------------------------" & vbNewLine)
@@ -799,7 +799,7 @@ Public Class frmInterface
         Configuration = New StreamWriter(filename)
 
         Configuration.Write(Application.CompanyName + vbNewLine)
-        Configuration.Write("Vigilon Compact Battery Standby & Loop Load Calculator" & vbNewLine)
+        Configuration.Write(appTitle & vbNewLine)
         Configuration.Write(Application.ProductVersion + vbNewLine)
         Configuration.Write("Interface" & vbNewLine)
         Configuration.Write(txtSite.Text + vbNewLine)
@@ -993,7 +993,7 @@ Public Class frmInterface
     Private Sub interfaceOperational()
 
         ' Compared against the exact placeholder text, so an empty field counts as set.
-        If txtSite.Text <> "Mandatory, please set this field" And txtContractor.Text <> "Mandatory, please set this field" Then
+        If txtSite.Text <> siteString And txtContractor.Text <> siteString Then
             TreeViewInterface.Enabled = True
         Else
             TreeViewInterface.Enabled = False

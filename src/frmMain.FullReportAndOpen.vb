@@ -105,7 +105,7 @@ Partial Public Class frmMain
 
         reportFile = New StreamWriter(filename)
         reportFile.Write(Application.CompanyName & vbNewLine)
-        reportFile.Write("Vigilon Compact Battery Standby & Loop Load Calculator" & vbNewLine)
+        reportFile.Write(appTitle & vbNewLine)
         ' Minor is padded to two digits and build to three, so version 2.5.17 prints as
         ' "2.05.017". No line break follows; the next two writes supply it and a blank line.
         reportFile.Write("Version: " & My.Application.Info.Version.Major & "." & Format(My.Application.Info.Version.Minor, "00") & "." & Format(My.Application.Info.Version.Build, "000"))
@@ -127,7 +127,7 @@ Partial Public Class frmMain
             reportFile.Write(pack("System type:", 50) & "Compact" & vbNewLine)
         End If
 
-        reportFile.Write(pack("Battery Capacity:", 50) & 12 & "Ah" & vbNewLine)
+        reportFile.Write(pack("Battery Capacity:", 50) & batteryCapacityAh & "Ah" & vbNewLine)
         reportFile.Write(pack("Copper network cards:", 50) & copperNetworkCount & vbNewLine)
         reportFile.Write(pack("Repeat panels:", 50) & repeatCount & vbNewLine)
 
@@ -157,7 +157,7 @@ Partial Public Class frmMain
         reportFile.Write(vbNewLine & "Loop Cards" & vbNewLine & vbNewLine)
 
 
-        For loop_no As Integer = 1 To 2  'List which loops are fitted.
+        For loop_no As Integer = 1 To MAX_LOOP_CARD_COUNT  'List which loops are fitted.
             If loopFitted(loop_no) = True Then
                 If loopArray(loop_no).mk3LoopFlag = True Then
                     reportFile.Write(pack("Loop " & loop_no & " (EN54pt23) fitted:", 50) & "Yes" & vbNewLine)
@@ -171,7 +171,7 @@ Partial Public Class frmMain
 
         reportFile.Write(vbNewLine)
 
-        For i As Integer = 1 To 2
+        For i As Integer = 1 To MAX_LOOP_CARD_COUNT
             If loopFitted(i) = True Then  'list all devices fitted on an activated loop.
                 reportFile.Write("---------------------------------------------------------------------------------" & vbNewLine)
                 reportFile.Write(vbNewLine)
@@ -219,7 +219,7 @@ Partial Public Class frmMain
             reportFile.Write(vbNewLine)
             reportFile.Write(pack("Audio Controller current: ", 50) & 30 & "mA" & vbNewLine)
 
-            For loopCount As Integer = 1 To 2
+            For loopCount As Integer = 1 To MAX_LOOP_CARD_COUNT
                 If loopFitted(loopCount) = True Then
                     Dim microDAUCounter As Integer = 1
                     reportFile.Write(vbNewLine)
@@ -265,7 +265,7 @@ Partial Public Class frmMain
         reportFile.Write("---------------------------------------------------------------------------------" & vbNewLine)
         reportFile.Write(vbNewLine)
 
-        reportFile.Write("Battery Standby (" & 12 & "Ah batteries)" & vbNewLine)
+        reportFile.Write("Battery Standby (" & batteryCapacityAh & "Ah batteries)" & vbNewLine)
         reportFile.Write(pack("Standby time:", 50) & convertTime(batteryStandby) & vbNewLine)
         ' These capacities are copied from the on-screen labels, so they show the last calculation
         ' displayed.
@@ -282,7 +282,7 @@ Partial Public Class frmMain
         End If
 
         ' Exit For keeps the warning to a single line even when both loops are overloaded.
-        For loop_no As Integer = 1 To 2
+        For loop_no As Integer = 1 To MAX_LOOP_CARD_COUNT
             If loopFitted(loop_no) = True Then
                 If checkLoopCurrent(loop_no) = False Then
                     reportFile.Write("WARNING: This system has an overloaded loop and will malfunction." & vbNewLine)
@@ -322,7 +322,7 @@ Partial Public Class frmMain
             If selectedNode.Name = "Compact Panel" Then
                 ' A panel takes at most one copper card and at most two network cards of any kind.
                 ' The total limit is checked first, so its message wins when both limits apply.
-                If copperNetworkCount < 1 And networkCount < 2 Then  'Check it is permitted to install extra network cards via menu option.
+                If copperNetworkCount < maxCopperNetworkCardCount And networkCount < maxNetworkCardCount Then  'Check it is permitted to install extra network cards via menu option.
 
                     copperNetworkCount += 1
                     networkCount += 1
@@ -331,15 +331,15 @@ Partial Public Class frmMain
                     networkNode.ToolTipText = "Copper network card current: " & 43 & "mA"
                     ' The Tag holds the card current in amps, 0.043, matching the 43mA per copper
                     ' card used in the report.
-                    networkNode.Tag = 43 / 1000
+                    networkNode.Tag = copperNetworkCardCurrent
                     networkNode.ContextMenuStrip = ContextMenuNetwork
                     treeviewSort()
                     configSaved = False
                     calcCurrents()
-                ElseIf networkCount >= 2 Then
-                    MsgBox("Only " & 2 & " network card(s) per Compact panel ", vbInformation + vbOKOnly, "Network Card Count")
+                ElseIf networkCount >= maxNetworkCardCount Then
+                    MsgBox("Only " & maxNetworkCardCount & " network card(s) per Compact panel ", vbInformation + vbOKOnly, "Network Card Count")
                 Else
-                    MsgBox("Only " & 1 & " copper network card(s) per Compact panel ", vbInformation + vbOKOnly, "Copper Network Card Count")
+                    MsgBox("Only " & maxCopperNetworkCardCount & " copper network card(s) per Compact panel ", vbInformation + vbOKOnly, "Copper Network Card Count")
                 End If
             End If
         End If
@@ -385,7 +385,7 @@ Partial Public Class frmMain
 
                 '* List which loops are fitted.
 
-                For loop_no As Integer = 1 To 2
+                For loop_no As Integer = 1 To MAX_LOOP_CARD_COUNT
                     ' Each loop record starts with "Not fitted" or some other text. Any other text
                     ' is followed by a type line. "EN54pt23" is followed by four more lines: mode,
                     ' CSA, length and topology, in that order.
@@ -406,7 +406,7 @@ Partial Public Class frmMain
                                 Case "Standard"
                                     loopArray(loop_no).mk3LoopFlag = False
                                     ' The limit is in amps, so the report prints it as 400mA.
-                                    loopArray(loop_no).loopMaxAlarmCurrent = 0.4
+                                    loopArray(loop_no).loopMaxAlarmCurrent = MAX_LOOP_CARD_CURRENT_MK2
                                 Case "EN54pt23"
                                     loopArray(loop_no).mk3LoopFlag = True
                                     loopArray(loop_no).mk3LoopConfigured = True
@@ -440,7 +440,7 @@ Partial Public Class frmMain
 
                 If accFitted = True Then
 
-                    For loop_no As Integer = 1 To 2  'enter microDAU information to array here.
+                    For loop_no As Integer = 1 To MAX_LOOP_CARD_COUNT  'enter microDAU information to array here.
                         If loopFitted(loop_no) = True Then
                             ' There is one count line per fitted loop, then a speaker-count line
                             ' and a volume line for each micro DAU. A count of 0 reads no pairs.
@@ -464,7 +464,7 @@ Partial Public Class frmMain
                 ' The line read just before this loop is a separator and is discarded. Quantities
                 ' follow as one line per device type per fitted loop, in deviceTypeCount order.
                 ' The file only lines up with the same device type list it was written with.
-                For loop_no As Integer = 1 To 2       '* Read all devices fitted.
+                For loop_no As Integer = 1 To MAX_LOOP_CARD_COUNT       '* Read all devices fitted.
                     If loopFitted(loop_no) = True Then '* list all devices fitted on an activated loop.
                         For j As Integer = 1 To deviceTypeCount
                             temp = Val(configFile.ReadLine())
@@ -480,7 +480,7 @@ Partial Public Class frmMain
                 configFile.Close()
                 constructTree()
 
-                For loop_no As Integer = 1 To 2
+                For loop_no As Integer = 1 To MAX_LOOP_CARD_COUNT
                     If loopFitted(loop_no) = True Then
                         ' The loop text is shown again with the currents of its Micro DAUs, which
                         ' constructTree adds after the loop node was written.

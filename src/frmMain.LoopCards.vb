@@ -22,7 +22,7 @@ Partial Public Class frmMain
 
 
         'Add loops
-        For loopId = 1 To 2
+        For loopId = 1 To MAX_LOOP_CARD_COUNT
             'if the loop card is fitted (and it should be)
             If loopFitted(loopId) = True Then
                 'then set it to false because it will get reset to true when the addLoop function is called.
@@ -46,13 +46,13 @@ Partial Public Class frmMain
             ' The tag holds the card current in amps (0.043 = 43mA), while the tooltip shows mA.
             Node = VariablesPanel.compactNode.Nodes.Add("Network", "Copper network card (SMT)", "Controller", "Controller")
             Node.ToolTipText = "Copper network card current: " & 43 & "mA"
-            Node.Tag = 0.043
+            Node.Tag = copperNetworkCardCurrent
             Node.ContextMenuStrip = ContextMenuNetwork
         Next
         For idx = 1 To fibreNetworkCount
             Node = VariablesPanel.compactNode.Nodes.Add("Network", "Fibre network card", "Controller", "Controller")
             Node.ToolTipText = "Fibre network card current: " & 22 & "mA"
-            Node.Tag = 0.022
+            Node.Tag = fibreNetworkCardCurrent
             Node.ContextMenuStrip = ContextMenuNetwork
         Next
 
@@ -98,7 +98,7 @@ Partial Public Class frmMain
             accNode.ToolTipText = "ACC current: " & 30 & "mA"
 
             'Add the micro DAUs.....
-            For loopMaster = 1 To 2
+            For loopMaster = 1 To MAX_LOOP_CARD_COUNT
                 'Only add daus if the loop is fitted.
                 If loopFitted(loopMaster) = True Then
                     ' A loop view without Voice has no VA Devices node, so its micro DAUs are lost.
@@ -111,11 +111,11 @@ Partial Public Class frmMain
                         Node.ContextMenuStrip = ContextMenuMicroDAU
                         Node.Tag = dauInfo(loopMaster, micCount)
 
-                        Node.ToolTipText = "Each Micro DAU increases the device count by " & 15 & " devices"
+                        Node.ToolTipText = "Each Micro DAU increases the device count by " & uDAUPseudoDeviceCount & " devices"
 
                         ' The effective count is the DAU count times 15, so 3 micro DAUs give 45.
                         ' It is rewritten on each pass with the same value.
-                        VariablesPanel.vaNodes(loopMaster).Text = "VA Devices - Effective device count: " & microDAUCount(loopMaster) * 15
+                        VariablesPanel.vaNodes(loopMaster).Text = "VA Devices - Effective device count: " & microDAUCount(loopMaster) * uDAUPseudoDeviceCount
 
 
                         ' A zero volume is shown as "0dB" so it doesn't read as "-0dB". Other
@@ -129,7 +129,7 @@ Partial Public Class frmMain
                         ' The label sits inside the format string, so any #, 0, '.' or ',' added
                         ' to it would be read by Format as a number placeholder.
                         str3 = Format(dauInfo(loopMaster, micCount).current, "  Alarm current: ###.###")
-                        Node.Text = 15 & " - Micro DAU - Speakers: " & dauInfo(loopMaster, micCount).speakerCount & volume & str3
+                        Node.Text = uDAUPseudoDeviceCount & " - Micro DAU - Speakers: " & dauInfo(loopMaster, micCount).speakerCount & volume & str3
                     Next
 
                     updateLoopNode(loopMaster)
@@ -139,7 +139,7 @@ Partial Public Class frmMain
         End If
 
         'Don't add ACC devices.
-        For loopMaster = 1 To 2
+        For loopMaster = 1 To MAX_LOOP_CARD_COUNT
             If loopFitted(loopMaster) Then
                 'The loop is fitted so add the loop details. But only if a load of devices is not zero.
                 For deviceIdx = 1 To deviceTypeCount
@@ -284,7 +284,7 @@ Partial Public Class frmMain
             loopArray(loopId).mk3LoopFlag = True 'Set flag for Mk3.
             loopNodes(loopId).ToolTipText = "Mk3 loop card current: " & 12 & "mA"
 
-            loopArray(loopId).loopMaxAlarmCurrent = 0.8
+            loopArray(loopId).loopMaxAlarmCurrent = MAX_LOOP_CARD_CURRENT_MK3
 
             addLoopInfoNode(loopNodes(loopId), loopId, True)
 
@@ -296,7 +296,7 @@ Partial Public Class frmMain
                 loopArray(loopId).mk3LoopCSA = mk3LoopCableCSA.MK3_LOOP_CSA_NOT_SET 'Set magic number to say that it hasn not been set yet.
                 loopArray(loopId).mk3LoopLoadTopology = mk3LoopLoadTopology.MK3_LOOP_LOAD_NOT_SET    'Set magic number to say that it hasn not been set yet.
                 loopArray(loopId).modeOfOperation = mk3LoopModeOfOperation.LOOP_MODE_ENHANCED   'Default to enhanced.
-                loopArray(loopId).loopMaxAlarmCurrent = 0.8
+                loopArray(loopId).loopMaxAlarmCurrent = MAX_LOOP_CARD_CURRENT_MK3
                 loopArray(loopId).mk3LoopLength = 100 'Set as default.
                 loopArray(loopId).force1km = False
             Else
@@ -305,11 +305,11 @@ Partial Public Class frmMain
                     ' The current limit and the icon both follow the stored mode: standard gives
                     ' 0.4A (400mA), any other mode gives 0.8A. The 0.8 set above is only the value
                     ' before this choice.
-                    loopArray(loopId).loopMaxAlarmCurrent = 0.4
+                    loopArray(loopId).loopMaxAlarmCurrent = MAX_LOOP_CARD_CURRENT_MK2
                     loopNodes(loopId).SelectedImageKey = "CardMk3"      'Assign icon file.
                     loopNodes(loopId).ImageKey = "CardMk3"                   'Assign icon file.
                 Else
-                    loopArray(loopId).loopMaxAlarmCurrent = 0.8
+                    loopArray(loopId).loopMaxAlarmCurrent = MAX_LOOP_CARD_CURRENT_MK3
                     loopNodes(loopId).SelectedImageKey = "CardMk3EN"      'Assign icon file.
                     loopNodes(loopId).ImageKey = "CardMk3EN"                   'Assign icon file.
                 End If
@@ -349,10 +349,10 @@ Partial Public Class frmMain
             loopArray(loopId).mk3LoopFlag = False    'Clear flag for Mk3.
             loopNodes(loopId).ToolTipText = "Mk2 loop card current: " & 37 & "mA"
 
-            loopArray(loopId).loopDetailedDescription = "Max cable length: " & 1000 & "m. "
-            loopArray(loopId).loopDetailedDescription += "Max devices: " & 200
-            loopArray(loopId).loopMaxDeviceCount = 200
-            loopArray(loopId).loopMaxAlarmCurrent = 0.4
+            loopArray(loopId).loopDetailedDescription = "Max cable length: " & MAX_LOOP_CABLE_LENGTH_MK2 & "m. "
+            loopArray(loopId).loopDetailedDescription += "Max devices: " & LOOP_CARD_DEVICE_LIMIT
+            loopArray(loopId).loopMaxDeviceCount = LOOP_CARD_DEVICE_LIMIT
+            loopArray(loopId).loopMaxAlarmCurrent = MAX_LOOP_CARD_CURRENT_MK2
 
             Call addLoopInfoNode(loopNodes(loopId), loopId, False)
 
@@ -372,7 +372,7 @@ Partial Public Class frmMain
 
         returnLoopId = 0
         'Find the next available loop space.
-        For loopId = 1 To 2
+        For loopId = 1 To MAX_LOOP_CARD_COUNT
             If loopFitted(loopId) = False Then
                 'This loop is not fitted, so return it.
                 returnLoopId = loopId
@@ -510,7 +510,7 @@ Partial Public Class frmMain
         writer = New StreamWriter(filename)
 
         writer.Write(Application.CompanyName & vbNewLine)
-        writer.Write("Vigilon Compact Battery Standby & Loop Load Calculator" & vbNewLine)
+        writer.Write(appTitle & vbNewLine)
         ' Minor is padded to two digits and build to three, so 2.5.17 is written as "2.05.017".
         writer.Write("Version: " & My.Application.Info.Version.Major & "." & Format(My.Application.Info.Version.Minor, "00") & "." & Format(My.Application.Info.Version.Build, "000"))
 
@@ -534,7 +534,7 @@ Partial Public Class frmMain
             writer.Write(pack("System type:", 50) & "Compact" & vbNewLine)
         End If
 
-        writer.Write(pack("Battery Capacity:", 50) & 12 & "Ah" & vbNewLine)
+        writer.Write(pack("Battery Capacity:", 50) & batteryCapacityAh & "Ah" & vbNewLine)
         writer.Write(pack("Copper network cards:", 50) & copperNetworkCount & vbNewLine)
         writer.Write(pack("Repeat panels:", 50) & repeatCount & vbNewLine)
 
@@ -565,7 +565,7 @@ Partial Public Class frmMain
         writer.Write("---------------------------------------------------------------------------------" & vbNewLine)
         writer.Write(vbNewLine & "Loop Cards" & vbNewLine & vbNewLine)
 
-        For loopIndex = 1 To 2
+        For loopIndex = 1 To MAX_LOOP_CARD_COUNT
             If loopFitted(loopIndex) = True Then
                 loopFlag3 = loopArray(loopIndex).mk3LoopFlag
 
@@ -583,7 +583,7 @@ Partial Public Class frmMain
 
         writer.Write(vbNewLine)
 
-        For loopIndex = 1 To 2
+        For loopIndex = 1 To MAX_LOOP_CARD_COUNT
             loopFlag2 = loopFitted(loopIndex)
 
             If loopFlag2 = True Then
@@ -624,7 +624,7 @@ Partial Public Class frmMain
         writer.Write("---------------------------------------------------------------------------------" & vbNewLine)
         writer.Write(vbNewLine)
 
-        writer.Write("Battery Standby (" & 12 & "Ah batteries)" & vbNewLine)
+        writer.Write("Battery Standby (" & batteryCapacityAh & "Ah batteries)" & vbNewLine)
         writer.Write(pack("Standby time:", 50) & convertTime(batteryStandby) & vbNewLine)
         ' The label text is copied as shown, so these lines match whatever the last current
         ' calculation displayed.
@@ -643,7 +643,7 @@ Partial Public Class frmMain
 
 
         'Check for overloaded loop.
-        For idx2 = 1 To 2
+        For idx2 = 1 To MAX_LOOP_CARD_COUNT
             ' Exit For writes the system warning once, even when both loops are overloaded.
             loopFlag2 = checkLoopCurrent(idx2)
             If loopFlag2 = False Then

@@ -47,7 +47,7 @@ Partial Public Class frmMain
 
         '#Read boilerplate from myself!
         sw.Write(Application.CompanyName & vbNewLine)
-        sw.Write("Vigilon Compact Battery Standby & Loop Load Calculator" & vbNewLine)
+        sw.Write(appTitle & vbNewLine)
         sw.Write(Application.ProductVersion & vbNewLine)
         '#This determines what type of system it is in CommonFunctions.readFromFile
         sw.Write("Compact System" & vbNewLine)
@@ -65,7 +65,7 @@ Partial Public Class frmMain
 
         ' Records are variable length. An unfitted loop writes one line, a Standard loop two, and
         ' an EN54pt23 loop six (name, type, mode, CSA, length, topology).
-        For loop1 = 1 To 2
+        For loop1 = 1 To MAX_LOOP_CARD_COUNT
             If VariablesPanel.loopFitted(loop1) = False Then
                 sw.Write("Not fitted" & vbNewLine)
             Else
@@ -102,7 +102,7 @@ Partial Public Class frmMain
         sw.Write(VariablesPanel.accFitted & vbNewLine)
 
         If VariablesPanel.accFitted Then
-            For loop1 = 1 To 2
+            For loop1 = 1 To MAX_LOOP_CARD_COUNT
                 If VariablesPanel.loopFitted(loop1) Then
                     ' And binds tighter than Or, so this reads (EN54pt23 and configured) or
                     ' Standard. An EN54pt23 loop that is not yet configured writes no micro DAU
@@ -137,7 +137,7 @@ Partial Public Class frmMain
         sw.Write("Device counts" & vbNewLine)
 
         '#Device Counts
-        For loop1 = 1 To 2
+        For loop1 = 1 To MAX_LOOP_CARD_COUNT
             If VariablesPanel.loopFitted(loop1) Then
                 For i = 1 To VariablesPanel.deviceTypeCount
                     j = VariablesPanel.loopArray(loop1).deviceQuantities(i)
@@ -173,7 +173,7 @@ Partial Public Class frmMain
         loopCard = 0
         ' Loop nodes are detached and held in blankNodes from index 1, so index 0 stays unused.
         ' They go back in only after the other children have been placed.
-        For i = 1 To 2
+        For i = 1 To MAX_LOOP_CARD_COUNT
             combinedName = "Loop " & i
             searchResult = TreeViewCompactSystem.Nodes.Find(combinedName, True)
 
@@ -364,7 +364,7 @@ Partial Public Class frmMain
         Next
 
         VariablesPanel.loopArray(loopNum).totalDeviceCount =
-        VariablesPanel.loopArray(loopNum).totalDeviceCount + (VariablesPanel.microDAUCount(loopNum) * 15)
+        VariablesPanel.loopArray(loopNum).totalDeviceCount + (VariablesPanel.microDAUCount(loopNum) * uDAUPseudoDeviceCount)
     End Sub
 
     Private Sub updateLoopNode(loopId As Integer)

@@ -15,13 +15,13 @@ Partial Public Class frmMain
 
         ' Loops are numbered 1 and 2 here and in every other loop over loops. Index 0 of these
         ' arrays and of deviceQuantities is never used.
-        For loopNo = 1 To 2
+        For loopNo = 1 To MAX_LOOP_CARD_COUNT
             ReDim loopArray(loopNo).deviceQuantities(deviceTypeCount)
         Next
 
-        ReDim infoNodes(2), loopNodes(2), squadDeviceNode(2), squadInterfaceNode(2)
-        ReDim scubedNode(2), node3x000Devices(2), node3x000Interfaces(2), node3x00Devices(2)
-        ReDim node3x00Interfaces(2), nodept23_S3(2), nodept23_S4(2), deviceNodes(2, deviceTypeCount)
+        ReDim infoNodes(MAX_LOOP_CARD_COUNT), loopNodes(MAX_LOOP_CARD_COUNT), squadDeviceNode(MAX_LOOP_CARD_COUNT), squadInterfaceNode(MAX_LOOP_CARD_COUNT)
+        ReDim scubedNode(MAX_LOOP_CARD_COUNT), node3x000Devices(MAX_LOOP_CARD_COUNT), node3x000Interfaces(MAX_LOOP_CARD_COUNT), node3x00Devices(MAX_LOOP_CARD_COUNT)
+        ReDim node3x00Interfaces(MAX_LOOP_CARD_COUNT), nodept23_S3(MAX_LOOP_CARD_COUNT), nodept23_S4(MAX_LOOP_CARD_COUNT), deviceNodes(MAX_LOOP_CARD_COUNT, deviceTypeCount)
 
         createUserDirectories()
 
@@ -79,14 +79,14 @@ Partial Public Class frmMain
 
     Private Sub AddRS485RepeatPanelToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddRS485RepeatPanelToolStripMenuItem.Click
         Dim newNode As TreeNode
-        If repeatCount < 1 Then
+        If repeatCount < maxRS485repeats Then
             newNode = compactNode.Nodes.Add("RS485 Repeat Panel", "RS485 Repeat Panel", "Repeat", "Repeat")
             repeatCount += 1
             newNode.ContextMenuStrip = ContextMenuRS485
             newNode.ToolTipText = "RS485 Repeat Panel current: " & 40 & "mA"
             treeviewSort()
         Else
-            MsgBox("Only " & 1 & " RS485 Repeat Panel(s) can be Compact powered", vbInformation, "RS485 Repeat Panel Count")
+            MsgBox("Only " & maxRS485repeats & " RS485 Repeat Panel(s) can be Compact powered", vbInformation, "RS485 Repeat Panel Count")
         End If
         configSaved = False
         calcCurrents()
@@ -286,7 +286,7 @@ Partial Public Class frmMain
         ' loops are skipped.
         checkMk3LoopsConfigured = True
 
-        For loopCount = 1 To 2
+        For loopCount = 1 To MAX_LOOP_CARD_COUNT
             If loopFitted(loopCount) Then
                 If loopArray(loopCount).mk3LoopFlag Then
                     If Not loopArray(loopCount).mk3LoopConfigured Then
@@ -308,23 +308,23 @@ Partial Public Class frmMain
             If activeNode.Name = "Compact Panel" Then
                 ' Both limits apply: at most 2 fibre cards and at most 2 network cards of any
                 ' kind.
-                If fibreNetworkCount < 2 And networkCount < 2 Then
+                If fibreNetworkCount < maxFibreNetworkCardCount And networkCount < maxNetworkCardCount Then
                     fibreNetworkCount += 1
                     networkCount += 1
                     newNetworkNode = activeNode.Nodes.Add("NETWORK", "Fibre network card", "Controller", "Controller")
                     newNetworkNode.ToolTipText = "Fibre network card current: " & 22 & "mA"
                     ' The Tag holds the card current in amps (0.022 A = 22 mA). The remove handler
                     ' uses this value to tell the card type.
-                    newNetworkNode.Tag = 0.022
+                    newNetworkNode.Tag = fibreNetworkCardCurrent
                     newNetworkNode.ContextMenuStrip = ContextMenuNetwork
                     treeviewSort()
                     configSaved = False
                     calcCurrents()
                 Else
-                    If networkCount >= 2 Then
-                        MsgBox("Only " & 2 & " network card(s) per Compact panel ", vbInformation, "Network Card Count")
+                    If networkCount >= maxNetworkCardCount Then
+                        MsgBox("Only " & maxNetworkCardCount & " network card(s) per Compact panel ", vbInformation, "Network Card Count")
                     Else
-                        MsgBox("Only " & 2 & " fibre network card(s) per Compact panel ", vbInformation, "Fibre Network Card Count")
+                        MsgBox("Only " & maxFibreNetworkCardCount & " fibre network card(s) per Compact panel ", vbInformation, "Fibre Network Card Count")
                     End If
                 End If
             End If
@@ -338,7 +338,7 @@ Partial Public Class frmMain
         removeNode = TreeViewCompactSystem.SelectedNode
 
         ' Only a Tag of exactly 0.043 counts as copper. Any other value is counted as fibre.
-        If removeNode.Tag = 0.043 Then
+        If removeNode.Tag = copperNetworkCardCurrent Then
             copperNetworkCount -= 1
         Else
             fibreNetworkCount -= 1
@@ -376,7 +376,7 @@ Partial Public Class frmMain
             accNode = compactNode.Nodes.Add("Audio controller card", "Audio controller card", "Controller", "Controller")
             accNode.ContextMenuStrip = ContextMenuACC
             accNode.ToolTipText = "ACC current: " & 30 & "mA"
-            For loop_count = 1 To 2
+            For loop_count = 1 To MAX_LOOP_CARD_COUNT
                 If loopFitted(loop_count) Then
                     ' VA devices are added to fitted loops that are either Mk2 or configured Mk3,
                     ' while the loop view shows Voice. An unconfigured Mk3 loop gets none.
@@ -411,7 +411,7 @@ Partial Public Class frmMain
         accNode.Remove()
         accNode = Nothing
 
-        For loopNum = 1 To 2                        ' we are doing what we are going to do, for loop 1 and 2
+        For loopNum = 1 To MAX_LOOP_CARD_COUNT                        ' we are doing what we are going to do, for loop 1 and 2
             If loopFitted(loopNum) = True Then      ' if a loop exists with the iteration of loopcount within loop card..
 
                 ' A loop added after the ACC with Voice hidden, or an EN54pt23 card not yet
@@ -435,7 +435,7 @@ Partial Public Class frmMain
         calcCurrents()
 
         ' Loop texts are written once the currents are recalculated.
-        For loopNum = 1 To 2
+        For loopNum = 1 To MAX_LOOP_CARD_COUNT
             If loopFitted(loopNum) Then updateLoopNode(loopNum)
         Next loopNum
 
@@ -544,10 +544,10 @@ Partial Public Class frmMain
         BACnetFitted = False
         AddBACnetCardToolStripMenuItem.Enabled = True
         ' Two master alarm circuits, numbered 1 and 2.
-        For loopCount = 1 To 2
+        For loopCount = 1 To maxMasterAlarms
             masterAlarmCurrents(loopCount) = 0
         Next loopCount
-        For loopCount = 1 To 2
+        For loopCount = 1 To MAX_LOOP_CARD_COUNT
             loopFitted(loopCount) = False
             vaNodes(loopCount) = Nothing
             microDAUCount(loopCount) = 0
@@ -564,9 +564,9 @@ Partial Public Class frmMain
     Private Sub defaultStrings()
         ' This placeholder must match the text tested in systemOperational. Otherwise it would
         ' count as a real entry.
-        txtContractor.Text = "Mandatory, please set this field"
-        txtSite.Text = "Mandatory, please set this field"
-        TextBoxEngineer.Text = "Mandatory, please set this field"
+        txtContractor.Text = siteString
+        txtSite.Text = siteString
+        TextBoxEngineer.Text = siteString
 
         LabelAWatts.Text = "Alarm power:"
 
@@ -580,7 +580,7 @@ Partial Public Class frmMain
 
         Label24hrs.Text = ""
         Label72hrs.Text = ""
-        GroupBoxStandby.Text = "Standby Time - with " & 12 & "Ah batteries"
+        GroupBoxStandby.Text = "Standby Time - with " & batteryCapacityAh & "Ah batteries"
 
     End Sub
 
@@ -676,9 +676,9 @@ Partial Public Class frmMain
 
         systemOperational = False
         ' Each field must be non-empty and different from the placeholder text.
-        If (txtContractor.Text <> "Mandatory, please set this field") And (txtContractor.Text <> "") Then
-            If (txtSite.Text <> "Mandatory, please set this field") And (txtSite.Text <> "") Then
-                If (TextBoxEngineer.Text <> "Mandatory, please set this field") And (TextBoxEngineer.Text <> "") Then
+        If (txtContractor.Text <> siteString) And (txtContractor.Text <> "") Then
+            If (txtSite.Text <> siteString) And (txtSite.Text <> "") Then
+                If (TextBoxEngineer.Text <> siteString) And (TextBoxEngineer.Text <> "") Then
                     systemOperational = True
                 End If
             End If
@@ -728,7 +728,7 @@ Partial Public Class frmMain
         Dim loopCount As Integer
 
 
-        For loopCount = 1 To 2
+        For loopCount = 1 To MAX_LOOP_CARD_COUNT
             If loopFitted(loopCount) Then
                 ' Only fitted loops count toward the panel total.
                 currentTotal += loopArray(loopCount).totalDeviceCount
@@ -739,7 +739,7 @@ Partial Public Class frmMain
 
         ' Returns True when the panel is over the limit. For example, 300 + 250 = 550 gives True,
         ' while exactly 512 gives False.
-        If currentTotal > 512 Then
+        If currentTotal > EN_BS_DEVICE_LIMIT Then
             checkPanelTotalDeviceCount = True
         End If
         ' A total of 0 restores the plain panel name. A total of 1 uses the singular "device".

@@ -240,11 +240,11 @@ Partial Public Class frmMain
         If loopArray(loopId).mk3LoopFlag Then 'if loop is a mk3 (en54pt23) card
             If Not mode = loopArray(loopId).modeOfOperation Then
                 If mode = 0 Then 'if current loop needs changing to standard device
-                    loopArray(loopId).loopMaxAlarmCurrent = 0.4
+                    loopArray(loopId).loopMaxAlarmCurrent = MAX_LOOP_CARD_CURRENT_MK2
                     loopNodes(loopId).SelectedImageKey = "CardMk3"
                     loopNodes(loopId).ImageKey = "CardMk3"
                 Else 'mk3 loop
-                    loopArray(loopId).loopMaxAlarmCurrent = 0.8
+                    loopArray(loopId).loopMaxAlarmCurrent = MAX_LOOP_CARD_CURRENT_MK3
                     loopNodes(loopId).SelectedImageKey = "CardMk3EN"
                     loopNodes(loopId).ImageKey = "CardMk3EN"
                 End If

@@ -359,7 +359,7 @@ Public Class input
             frmMain.calcCurrents()
 
         Else
-            loopArray(loopId).breakerConstraint = 200
+            loopArray(loopId).breakerConstraint = LOOP_CARD_DEVICE_LIMIT
         End If
 
         LabelBreakerConstraint.Text = loopArray(loopId).breakerConstraint
@@ -409,8 +409,8 @@ Public Class input
     Public Sub manageDeviceConstraint()
         If deviceArray(deviceId).constraint = 0 Then
             deviceConstraint = CInt(Int(loopArray(loopId).loopMaxAlarmCurrent / (deviceArray(deviceId).alarmCurrent / 1000000)))
-            If (deviceConstraint > 200) Then
-                deviceConstraint = 200
+            If (deviceConstraint > LOOP_CARD_DEVICE_LIMIT) Then
+                deviceConstraint = LOOP_CARD_DEVICE_LIMIT
             End If
         Else
             deviceConstraint = deviceArray(deviceId).constraint

@@ -58,7 +58,7 @@ Public Class inputMA
 
         master = getMasterAlarmCurrent()
         ' Stops at the 250 mA limit, the same limit the wheels are checked against.
-        If master <> 250I Then
+        If master <> MASTER_ALARMS_MAX_CURRENT_MA Then
             master += 1
         End If
         displayCurrentSetting(master)
@@ -109,7 +109,7 @@ Public Class inputMA
         ' Wheels roll on their own with no carry, so a total over 250 puts back only the wheel
         ' just moved. For example, at 2-5-0, pressing tens up gives 2-6-0 = 260, and the tens
         ' wheel goes back to 5.
-        If currentMaster > 250I Then
+        If currentMaster > MASTER_ALARMS_MAX_CURRENT_MA Then
             'snap back to old reading on the wheel, probably because limit was exceeded
             aTextBox.Text = oldValue
         End If
@@ -138,13 +138,13 @@ Public Class inputMA
             Case "Master alarm circuit 2"
                 circuit = 2
         End Select
-        determineWheelMaximums(250I)
+        determineWheelMaximums(MASTER_ALARMS_MAX_CURRENT_MA)
 
         ' The value saved here is what Cancel restores. If the name matches neither circuit,
         ' circuit keeps its previous value.
         oldCurrent = masterAlarmCurrents(circuit)
 
-        LabelMaximumCurrent.Text = "Maximum current: " & 250I & "mA"
+        LabelMaximumCurrent.Text = "Maximum current: " & MASTER_ALARMS_MAX_CURRENT_MA & "mA"
         displayCurrentSetting(masterAlarmCurrents(circuit))
     End Sub
 
