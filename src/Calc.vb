@@ -8,7 +8,7 @@ Module Calc
     Public Sub calcTotalQuiescentCurrent()
         ' Sums panel, option and loop quiescent draw into quiescentCurrent. The watts label
         ' multiplies it by 24. Only loops 1 and 2 are read.
-        Dim cofnode As TreeNode
+        Dim vaDeviceNode As TreeNode
         Dim tempQuiescentPowerDraw, tempLoopQuiescent As Double
         Dim loopId As Integer
         Dim deviceId, deviceTotal As Integer
@@ -54,8 +54,8 @@ Module Calc
                     ' Each Micro DAU node counts a fixed 1.5 mA here and its Tag is not read. The
                     ' current goes into the panel total and also into the loop before the loop is
                     ' converted.
-                    For Each cofnode In vaNodes(loopId).Nodes
-                        If cofnode.Name = "Micro DAU" Then
+                    For Each vaDeviceNode In vaNodes(loopId).Nodes
+                        If vaDeviceNode.Name = "Micro DAU" Then
                             'Micro DAU current draw
                             quiescentCurrent += uDAUQuiescentCurrent
                             loopArray(loopId).quiescentCurrent += uDAUQuiescentCurrent
@@ -157,7 +157,7 @@ Module Calc
     End Sub
     'Loop Alarm Current
     Public Sub calculateLoopAlarmCurrent(ByVal loopId As UShort)
-        Dim cofnode As TreeNode
+        Dim vaDeviceNode As TreeNode
         Dim tempInfo As DAUStructure
         Dim tempDeviceTotal As Integer
         Dim tempDevicesInFire As Integer
@@ -194,11 +194,11 @@ Module Calc
         Next
         'Extra calcs for Output Devices
         If Not vaNodes(loopId) Is Nothing Then
-            For Each cofnode In vaNodes(loopId).Nodes
-                If cofnode.Name = "Micro DAU" Then
+            For Each vaDeviceNode In vaNodes(loopId).Nodes
+                If vaDeviceNode.Name = "Micro DAU" Then
                     ' Tag must hold a DAUStructure. Only the MICRO_DAU type adds its own current,
                     ' and it goes into both the panel total and the loop.
-                    tempInfo = cofnode.Tag
+                    tempInfo = vaDeviceNode.Tag
                     Select Case tempInfo.DAUType
                         Case dauTypeEnum.MICRO_DAU 'Micro DAU current draw
                             alarmCurrent += tempInfo.current
@@ -228,7 +228,7 @@ Module Calc
         ' Checks raw loop currents, before PSU conversion, against loopMaxAlarmCurrent. Unlike the
         ' total calculations, a device whose description contains "pair" in any case is counted
         ' twice. Every Micro DAU node adds its Tag current whatever its type.
-        Dim cofnode As TreeNode
+        Dim vaDeviceNode As TreeNode
         Dim dauData As DAUStructure
         Dim tempDeviceTotal, deviceId As Integer
         Dim quiescentTotal, tempAmps, alarmLoop, alarmTotal As Double
@@ -267,9 +267,9 @@ Module Calc
 
         'Add currents for Output devices
         If Not vaNodes(loopId) Is Nothing Then
-            For Each cofnode In vaNodes(loopId).Nodes
-                If cofnode.Name = "Micro DAU" Then
-                    dauData = cofnode.Tag
+            For Each vaDeviceNode In vaNodes(loopId).Nodes
+                If vaDeviceNode.Name = "Micro DAU" Then
+                    dauData = vaDeviceNode.Tag
                     alarmTotal += dauData.current
                 End If
             Next
@@ -299,10 +299,10 @@ Module Calc
         standardCount = standardDeviceCount(loopId)
         If standardCount > 0 Then
             'Standard Mode
-            frmMain.changeLoopMode(loopId, 0)
+            frmMain.changeLoopMode(loopId, mk3LoopModeOfOperation.LOOP_MODE_STANDARD)
         Else
             'Class Change
-            frmMain.changeLoopMode(loopId, 1)
+            frmMain.changeLoopMode(loopId, mk3LoopModeOfOperation.LOOP_MODE_ENHANCED)
         End If
     End Function
     'Total Standby
@@ -355,27 +355,27 @@ Module Calc
         End If
 
         'Mah Calcs
-        Dim tempVar As Double
+        Dim capacity As Double
         ' Capacities needed for the same currents. battery30 works to 72 hours, matching its
         ' label.
-        tempVar = (battery24(quiescentCurrent, alarmCurrent, alarmTime))
-        frmMain.Label24hrs.Text = CStr(Format(tempVar, "###.##Ah")) + " for 24Hrs"
-        tempVar = (battery30(quiescentCurrent, alarmCurrent, alarmTime))
-        frmMain.Label72hrs.Text = CStr(Format(tempVar, "###.##Ah")) + " for 72Hrs"
+        capacity = (battery24(quiescentCurrent, alarmCurrent, alarmTime))
+        frmMain.Label24hrs.Text = CStr(Format(capacity, "###.##Ah")) + " for 24Hrs"
+        capacity = (battery30(quiescentCurrent, alarmCurrent, alarmTime))
+        frmMain.Label72hrs.Text = CStr(Format(capacity, "###.##Ah")) + " for 72Hrs"
     End Sub
 
     Private Function get_alarm_derate(ByVal alarm_current_temp)
 
         Dim alarm_derate As Double
-        Dim x As Double
+        Dim excessCurrent As Double
         alarm_derate = 1
 
         ' The derate drops 0.01 for each 0.1 A, or part of one, above 0.6 A, so 0.85 A gives 0.97.
         ' At 0.6 A or less it stays exactly 1, which callers test with =.
-        x = alarm_current_temp - battery_current_breakpoint
-        Do While x > 0
+        excessCurrent = alarm_current_temp - battery_current_breakpoint
+        Do While excessCurrent > 0
             alarm_derate = alarm_derate - 0.01
-            x -= battery_current_interval
+            excessCurrent -= battery_current_interval
         Loop
 
         get_alarm_derate = alarm_derate
@@ -386,9 +386,9 @@ Module Calc
     Public Function batterySubCalc(ByVal quiescent_current As Double, ByVal alarm_current As Double, ByVal battery_capacity As Double, ByVal alarm_time As Single) As Double
 
         Dim alarm_derate As Double
-        Dim temporary As Double
-        Dim temporary_2 As Double
-        Dim temporary_3 As Double
+        Dim usableCapacity As Double
+        Dim standbyHours As Double
+        Dim capacityFactor As Double
         Dim standbytimeborder As Double
 
         alarm_derate = get_alarm_derate(alarm_current)
@@ -396,28 +396,28 @@ Module Calc
         ' Only 80% of battery_capacity is counted as usable. Example: 12 Ah, 0.5 A alarm for 0.5 h
         ' and 0.2 A quiescent give (9.6 - 0.25) / 0.2 = 46.75 h. A zero quiescent current gives
         ' Infinity or NaN, not an error.
-        temporary = ((battery_capacity * derate_percentage) - (alarm_current * alarm_time))
-        temporary_2 = temporary / quiescent_current
+        usableCapacity = ((battery_capacity * derate_percentage) - (alarm_current * alarm_time))
+        standbyHours = usableCapacity / quiescent_current
 
         If (alarm_derate = 1) Or (alarm_time = 0) Then
-            batterySubCalc = temporary_2
+            batterySubCalc = standbyHours
         Else
 
             ' Alarm time as a share of the first estimate scales the derate loss, so a short alarm
             ' against a long standby cuts capacity very little.
-            standbytimeborder = alarm_time / temporary_2
+            standbytimeborder = alarm_time / standbyHours
 
-            temporary_3 = 1 - ((1 - alarm_derate) * standbytimeborder)
+            capacityFactor = 1 - ((1 - alarm_derate) * standbytimeborder)
 
-            temporary = ((battery_capacity * temporary_3) * derate_percentage) - (alarm_current * alarm_time)
-            temporary_2 = temporary / quiescent_current
+            usableCapacity = ((battery_capacity * capacityFactor) * derate_percentage) - (alarm_current * alarm_time)
+            standbyHours = usableCapacity / quiescent_current
 
             ' Negative standby, when alarm use exceeds usable capacity, is returned as 0 in this
             ' branch.
-            If temporary_2 < 0 Then
+            If standbyHours < 0 Then
                 batterySubCalc = 0
             Else
-                batterySubCalc = temporary_2
+                batterySubCalc = standbyHours
             End If
 
         End If
@@ -427,8 +427,8 @@ Module Calc
     Public Function battery30(ByVal quiescent_current As Double, ByVal alarm_current As Double, ByVal alarm_time As Single) As Double
 
         Dim alarm_derate As Double
-        Dim temporary_2 As Double
-        Dim temporary_3 As Double
+        Dim alarmShare As Double
+        Dim capacityFactor As Double
 
         ' Reverse of batterySubCalc over 72 h standby. For example, 0.2 A quiescent and 0.5 A for
         ' 0.5 h give (14.4 + 0.25) / 0.8 = 18.31 Ah.
@@ -438,11 +438,11 @@ Module Calc
             'No Derating
             battery30 = ((72 * quiescent_current) + (alarm_current * alarm_time)) / derate_percentage
         Else
-            temporary_2 = alarm_time / 72
+            alarmShare = alarm_time / 72
 
-            temporary_3 = (1 - ((1 - alarm_derate) * temporary_2))
+            capacityFactor = (1 - ((1 - alarm_derate) * alarmShare))
 
-            battery30 = ((72 * quiescent_current) + (alarm_current * alarm_time)) / (derate_percentage * temporary_3)
+            battery30 = ((72 * quiescent_current) + (alarm_current * alarm_time)) / (derate_percentage * capacityFactor)
         End If
 
     End Function
@@ -450,8 +450,8 @@ Module Calc
     Public Function battery24(ByVal quiescent_current As Double, ByVal alarm_current As Double, ByVal alarm_time As Single) As Double
 
         Dim alarm_derate As Double
-        Dim temporary_2 As Double
-        Dim temporary_3 As Double
+        Dim alarmShare As Double
+        Dim capacityFactor As Double
 
         ' Same as battery30 but over 24 h. The same currents give (4.8 + 0.25) / 0.8 = 6.31 Ah.
         alarm_derate = get_alarm_derate(alarm_current)
@@ -460,11 +460,11 @@ Module Calc
             'No Derating
             battery24 = ((24 * quiescent_current) + (alarm_current * alarm_time)) / derate_percentage
         Else
-            temporary_2 = alarm_time / 24
+            alarmShare = alarm_time / 24
 
-            temporary_3 = (1 - ((1 - alarm_derate) * temporary_2))
+            capacityFactor = (1 - ((1 - alarm_derate) * alarmShare))
 
-            battery24 = ((24 * quiescent_current) + (alarm_current * alarm_time)) / (derate_percentage * temporary_3)
+            battery24 = ((24 * quiescent_current) + (alarm_current * alarm_time)) / (derate_percentage * capacityFactor)
         End If
 
     End Function

@@ -108,17 +108,17 @@ Class DialogLoopConfigure
             End If
         End If
 
-        Dim sdc As Integer
-        Dim edc As Integer
+        Dim standardCount As Integer
+        Dim en54pt23Count As Integer
 
         'update device count info too
-        sdc = Calc.standardDeviceCount(loopId)
-        edc = Calc.en54pt23DeviceCount(loopId)
-        lblStandardCount.Text = sdc
-        lblEN54Count.Text = edc
+        standardCount = Calc.standardDeviceCount(loopId)
+        en54pt23Count = Calc.en54pt23DeviceCount(loopId)
+        lblStandardCount.Text = standardCount
+        lblEN54Count.Text = en54pt23Count
 
         ' A single standard device is enough to show the loop as Standard.
-        If sdc > 0 Then
+        If standardCount > 0 Then
             lblMode.Text = "Standard"
         Else
             lblMode.Text = "Enhanced"

@@ -26,7 +26,7 @@ Public Class deviceInfo
 
     Public Sub showDevice(ByVal currentNode As TreeNode)
         Dim node As nodeTagStructure
-        Dim daunode As DAUStructure
+        Dim dauData As DAUStructure
 
         ' A node named "Micro DAU" carries a DAUStructure tag; every other node carries a
         ' nodeTagStructure.
@@ -62,12 +62,12 @@ Public Class deviceInfo
             ''Show the right image.
             PictureBoxClassification.Image = frmMain.ImageList1.Images(currentNode.ImageKey)
         Else
-            daunode = currentNode.Tag
+            dauData = currentNode.Tag
             lblproduct.Text = currentNode.Name
             lblClassification.Text = deviceClassificationStrings(deviceClassification.VOICE)
             lblQuiescentCurrent.Text = "1500" & "uA"
             ' The value is truncated to whole milliamps, e.g. 0.0456 gives "45mA".
-            lblAlarmCurrent.Text = Int(daunode.current * 1000) & "mA"
+            lblAlarmCurrent.Text = Int(dauData.current * 1000) & "mA"
             lblmaximum.Text = 5
         End If
         Me.Show()

@@ -9,7 +9,7 @@ Public Class formUDAU
         Me.DialogResult = Windows.Forms.DialogResult.OK
 
         Dim commentVolume As String
-        Dim stringtemp As String
+        Dim alarmCurrentText As String
 
         Dim udauTemp As VariablesPanel.DAUStructure = dauNode.Tag
 
@@ -27,8 +27,8 @@ Public Class formUDAU
             commentVolume = "  Volume: -" + CStr(udauTemp.volume) + "dB"
         End If
 
-        stringtemp = Format(udauTemp.current, "  Alarm current: ###.###")
-        dauNode.Text = CStr(uDAUPseudoDeviceCount) + " - Micro DAU" + " - Speakers: " + CStr(udauTemp.speakerCount) + commentVolume + stringtemp
+        alarmCurrentText = Format(udauTemp.current, "  Alarm current: ###.###")
+        dauNode.Text = CStr(uDAUPseudoDeviceCount) + " - Micro DAU" + " - Speakers: " + CStr(udauTemp.speakerCount) + commentVolume + alarmCurrentText
 
         Me.Close()
 

@@ -768,16 +768,16 @@ Public Class frmInterface
     ''' comes back unchanged. Example: pack("Alarm", 10) gives "Alarm" plus five spaces.
     ''' </summary>
     Private Function pack(ByVal tempString As String, length As Integer) As String
-        Dim A As Integer
-        Dim B As Integer
-        B = Len(tempString)
+        Dim padding As Integer
+        Dim textLength As Integer
+        textLength = Len(tempString)
 
-        A = length - B
-        If A <= 0 Then
+        padding = length - textLength
+        If padding <= 0 Then
             Return tempString
         End If
 
-        For p = 1 To A
+        For p = 1 To padding
             tempString = tempString + " "
         Next
 
@@ -847,7 +847,7 @@ Public Class frmInterface
         Dim treeInterfaceData As nodeDataStructure
         Dim treeNodeData As nodeDataStructure
         Dim nodeName As String
-        Dim nodeType As Integer
+        Dim nodeCount As Integer
         Dim tn As TreeNode
 
         Dim nodeCurrent As Double
@@ -884,8 +884,8 @@ Public Class frmInterface
             ' them.
             RadioButton02.Checked = Configuration.ReadLine()
             RadioButton12.Checked = Configuration.ReadLine()
-            nodeType = Val(Configuration.ReadLine())
-            For p = 1 To nodeType
+            nodeCount = Val(Configuration.ReadLine())
+            For p = 1 To nodeCount
                 nodeName = Configuration.ReadLine() 'Node type
                 nodeCurrent = Val(Configuration.ReadLine()) 'Node current
                 Select Case nodeName
@@ -1001,7 +1001,7 @@ Public Class frmInterface
 
     End Sub
 
-    Private Sub TreeView1_MouseUp(sender As Object, e As MouseEventArgs) Handles TreeViewInterface.MouseUp
+    Private Sub TreeViewInterface_MouseUp(sender As Object, e As MouseEventArgs) Handles TreeViewInterface.MouseUp
         Dim treeNode As TreeNode
         Dim treeNodeData As nodeDataStructure
 

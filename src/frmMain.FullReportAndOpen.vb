@@ -9,7 +9,7 @@ Partial Public Class frmMain
         ' The loop card node's Tag holds a nodeTagStructure whose loopId indexes loopFitted and
         ' loopArray.
         Dim tagInfo As VariablesPanel.nodeTagStructure = selectedNode.Tag
-        Dim loop_no As UShort
+        Dim deviceId As UShort
 
         DialogResult = MsgBox("Are you sure you want to remove this loop?", vbQuestion + vbYesNo, "Confirm loop removal")
 
@@ -27,10 +27,10 @@ Partial Public Class frmMain
 
             loopArray(tagInfo.loopId).totalDeviceCount = 0
 
-            ' This counter walks device types, not loops. Zeroing the quantities stops a later
-            ' card in the same slot from inheriting the removed devices.
-            For loop_no = 1 To deviceTypeCount
-                loopArray(tagInfo.loopId).deviceQuantities(loop_no) = 0
+            ' Zeroing the quantities stops a later card in the same slot from inheriting the removed
+            ' devices.
+            For deviceId = 1 To deviceTypeCount
+                loopArray(tagInfo.loopId).deviceQuantities(deviceId) = 0
             Next
             vaNodes(tagInfo.loopId) = Nothing
             microDAUCount(tagInfo.loopId) = 0
@@ -348,7 +348,7 @@ Partial Public Class frmMain
 
     Public Sub openConfiguration(ByVal fileName As String)
 
-        Dim temp As Double
+        Dim quantity As Double
         Dim configFile As StreamReader = Nothing
         Dim loopValid As Boolean
 
@@ -467,11 +467,11 @@ Partial Public Class frmMain
                 For loop_no As Integer = 1 To MAX_LOOP_CARD_COUNT       '* Read all devices fitted.
                     If loopFitted(loop_no) = True Then '* list all devices fitted on an activated loop.
                         For j As Integer = 1 To deviceTypeCount
-                            temp = Val(configFile.ReadLine())
-                            loopArray(loop_no).deviceQuantities(j) = temp
+                            quantity = Val(configFile.ReadLine())
+                            loopArray(loop_no).deviceQuantities(j) = quantity
 
-                            If temp <> 0 Then
-                                loopArray(loop_no).deviceQuantities(j) = temp
+                            If quantity <> 0 Then
+                                loopArray(loop_no).deviceQuantities(j) = quantity
                             End If
                         Next
                     End If

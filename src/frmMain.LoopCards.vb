@@ -9,11 +9,11 @@ Partial Public Class frmMain
         Dim nodeTag As nodeTagStructure
         Dim loopId As Integer
         Dim nodeArray() As TreeNode
-        Dim str3 As String
+        Dim alarmCurrentText As String
         Dim deviceIdx As Integer
-        Dim micCount As Integer
+        Dim dauIndex As Integer
         Dim volume As String
-        Dim loopMaster As Integer
+        Dim loopNum As Integer
 
 
         ' The tree is reset first, so the nodes looked up by name further down exist before they
@@ -98,76 +98,76 @@ Partial Public Class frmMain
             accNode.ToolTipText = "ACC current: " & 30 & "mA"
 
             'Add the micro DAUs.....
-            For loopMaster = 1 To MAX_LOOP_CARD_COUNT
+            For loopNum = 1 To MAX_LOOP_CARD_COUNT
                 'Only add daus if the loop is fitted.
-                If loopFitted(loopMaster) = True Then
+                If loopFitted(loopNum) = True Then
                     ' A loop view without Voice has no VA Devices node, so its micro DAUs are lost.
-                    If VariablesPanel.vaNodes(loopMaster) Is Nothing Then microDAUCount(loopMaster) = 0
+                    If VariablesPanel.vaNodes(loopNum) Is Nothing Then microDAUCount(loopNum) = 0
                     ' The micro DAUs are added from the highest index down to 1. A count of zero
                     ' adds nothing and leaves the VA node text unchanged.
-                    For micCount = microDAUCount(loopMaster) To 1 Step -1
+                    For dauIndex = microDAUCount(loopNum) To 1 Step -1
                         'add micro daus to a particular loop
-                        Node = VariablesPanel.vaNodes(loopMaster).Nodes.Add("Micro DAU", "Micro DAU", "DAU", "DAU")
+                        Node = VariablesPanel.vaNodes(loopNum).Nodes.Add("Micro DAU", "Micro DAU", "DAU", "DAU")
                         Node.ContextMenuStrip = ContextMenuMicroDAU
-                        Node.Tag = dauInfo(loopMaster, micCount)
+                        Node.Tag = dauInfo(loopNum, dauIndex)
 
                         Node.ToolTipText = "Each Micro DAU increases the device count by " & uDAUPseudoDeviceCount & " devices"
 
                         ' The effective count is the DAU count times 15, so 3 micro DAUs give 45.
                         ' It is rewritten on each pass with the same value.
-                        VariablesPanel.vaNodes(loopMaster).Text = "VA Devices - Effective device count: " & microDAUCount(loopMaster) * uDAUPseudoDeviceCount
+                        VariablesPanel.vaNodes(loopNum).Text = "VA Devices - Effective device count: " & microDAUCount(loopNum) * uDAUPseudoDeviceCount
 
 
                         ' A zero volume is shown as "0dB" so it doesn't read as "-0dB". Other
                         ' values are shown negated, as an attenuation.
-                        If dauInfo(loopMaster, micCount).volume = 0 Then
+                        If dauInfo(loopNum, dauIndex).volume = 0 Then
                             volume = "  Volume: 0dB"
                         Else
-                            volume = "  Volume: -" & dauInfo(loopMaster, micCount).volume & "dB"
+                            volume = "  Volume: -" & dauInfo(loopNum, dauIndex).volume & "dB"
                         End If
 
                         ' The label sits inside the format string, so any #, 0, '.' or ',' added
                         ' to it would be read by Format as a number placeholder.
-                        str3 = Format(dauInfo(loopMaster, micCount).current, "  Alarm current: ###.###")
-                        Node.Text = uDAUPseudoDeviceCount & " - Micro DAU - Speakers: " & dauInfo(loopMaster, micCount).speakerCount & volume & str3
+                        alarmCurrentText = Format(dauInfo(loopNum, dauIndex).current, "  Alarm current: ###.###")
+                        Node.Text = uDAUPseudoDeviceCount & " - Micro DAU - Speakers: " & dauInfo(loopNum, dauIndex).speakerCount & volume & alarmCurrentText
                     Next
 
-                    updateLoopNode(loopMaster)
+                    updateLoopNode(loopNum)
 
                 End If
             Next
         End If
 
         'Don't add ACC devices.
-        For loopMaster = 1 To MAX_LOOP_CARD_COUNT
-            If loopFitted(loopMaster) Then
+        For loopNum = 1 To MAX_LOOP_CARD_COUNT
+            If loopFitted(loopNum) Then
                 'The loop is fitted so add the loop details. But only if a load of devices is not zero.
                 For deviceIdx = 1 To deviceTypeCount
                     ' Device types with a zero quantity are skipped, and their nodes keep whatever
                     ' text they already had.
-                    If loopArray(loopMaster).deviceQuantities(deviceIdx) <> 0 Then
-                        deviceNodes(loopMaster, deviceIdx).Text = loopArray(loopMaster).deviceQuantities(deviceIdx) & "  -  " & deviceArray(deviceIdx).description
+                    If loopArray(loopNum).deviceQuantities(deviceIdx) <> 0 Then
+                        deviceNodes(loopNum, deviceIdx).Text = loopArray(loopNum).deviceQuantities(deviceIdx) & "  -  " & deviceArray(deviceIdx).description
 
 
                         ' The tag is read into a local, changed and stored back as a whole, so the
                         ' node always ends up holding the new count however the tag type is
                         ' copied.
-                        nodeTag = deviceNodes(loopMaster, deviceIdx).Tag
-                        nodeTag.deviceCount = loopArray(loopMaster).deviceQuantities(deviceIdx)
-                        deviceNodes(loopMaster, deviceIdx).Tag = nodeTag
+                        nodeTag = deviceNodes(loopNum, deviceIdx).Tag
+                        nodeTag.deviceCount = loopArray(loopNum).deviceQuantities(deviceIdx)
+                        deviceNodes(loopNum, deviceIdx).Tag = nodeTag
 
-                        updateHubNodes(deviceNodes(loopMaster, deviceIdx))
+                        updateHubNodes(deviceNodes(loopNum, deviceIdx))
 
                     End If
                 Next deviceIdx
                 ' The total device count is worked out before updateLoopNode, so the loop node
                 ' shows the new total.
-                totalDeviceCount(loopMaster)
-                updateLoopNode(loopMaster)
+                totalDeviceCount(loopNum)
+                updateLoopNode(loopNum)
             Else
                 'leave the loop node in its configured state (trust me).
             End If
-        Next loopMaster
+        Next loopNum
 
         ' Currents are worked out only after every card, DAU and device count is in the tree.
         calcCurrents()
@@ -499,12 +499,12 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub writeShortReport(filename As String)
-        Dim idx2 As Integer
+        Dim loopNum As Integer
         Dim str As String
         Dim loopIndex As Integer
         Dim writer As StreamWriter
         Dim loopFlag2 As Boolean
-        Dim loopFlag3 As Boolean
+        Dim mk3Flag As Boolean
 
         ' Opening the writer this way replaces any existing file at this path.
         writer = New StreamWriter(filename)
@@ -567,9 +567,9 @@ Partial Public Class frmMain
 
         For loopIndex = 1 To MAX_LOOP_CARD_COUNT
             If loopFitted(loopIndex) = True Then
-                loopFlag3 = loopArray(loopIndex).mk3LoopFlag
+                mk3Flag = loopArray(loopIndex).mk3LoopFlag
 
-                If loopFlag3 = True Then
+                If mk3Flag = True Then
                     'MK3
                     writer.Write(pack("Loop " & loopIndex & " (EN54pt23) fitted:", 50) & "Yes" & vbNewLine)
                 Else
@@ -643,9 +643,9 @@ Partial Public Class frmMain
 
 
         'Check for overloaded loop.
-        For idx2 = 1 To MAX_LOOP_CARD_COUNT
+        For loopNum = 1 To MAX_LOOP_CARD_COUNT
             ' Exit For writes the system warning once, even when both loops are overloaded.
-            loopFlag2 = checkLoopCurrent(idx2)
+            loopFlag2 = checkLoopCurrent(loopNum)
             If loopFlag2 = False Then
                 'Then a loop is overloaded.
                 writer.Write("WARNING: This system has an overloaded loop and will malfunction." & vbNewLine)

@@ -1,9 +1,5 @@
 Partial Public Class frmMain
 
-
-#Region "Control Creation"
-#End Region
-
     ''' <summary>
     ''' Currents are stored in amps and shown in mA. For example, 0.025 shows as 25mA.
     ''' </summary>
@@ -39,9 +35,9 @@ Partial Public Class frmMain
     ''' Adding, removing or reordering any write changes the file layout.
     ''' </summary>
     Sub saveConfiguration(fileName As String)
-        Dim loop1 As Integer
-        Dim i As Integer
-        Dim j As Integer
+        Dim loopId As Integer
+        Dim deviceId As Integer
+        Dim quantity As Integer
         Dim sw As System.IO.StreamWriter
         sw = New System.IO.StreamWriter(fileName)
 
@@ -65,19 +61,19 @@ Partial Public Class frmMain
 
         ' Records are variable length. An unfitted loop writes one line, a Standard loop two, and
         ' an EN54pt23 loop six (name, type, mode, CSA, length, topology).
-        For loop1 = 1 To MAX_LOOP_CARD_COUNT
-            If VariablesPanel.loopFitted(loop1) = False Then
+        For loopId = 1 To MAX_LOOP_CARD_COUNT
+            If VariablesPanel.loopFitted(loopId) = False Then
                 sw.Write("Not fitted" & vbNewLine)
             Else
-                sw.Write("Loop " & loop1 & vbNewLine)
-                If VariablesPanel.loopArray(loop1).mk3LoopFlag = False Then
+                sw.Write("Loop " & loopId & vbNewLine)
+                If VariablesPanel.loopArray(loopId).mk3LoopFlag = False Then
                     sw.Write("Standard" & vbNewLine)
                 Else
                     sw.Write("EN54pt23" & vbNewLine)
-                    sw.Write(VariablesPanel.loopArray(loop1).modeOfOperation & vbNewLine)
-                    sw.Write(VariablesPanel.loopArray(loop1).mk3LoopCSA & vbNewLine)
-                    sw.Write(VariablesPanel.loopArray(loop1).mk3LoopLength & vbNewLine)
-                    sw.Write(VariablesPanel.loopArray(loop1).mk3LoopLoadTopology & vbNewLine)
+                    sw.Write(VariablesPanel.loopArray(loopId).modeOfOperation & vbNewLine)
+                    sw.Write(VariablesPanel.loopArray(loopId).mk3LoopCSA & vbNewLine)
+                    sw.Write(VariablesPanel.loopArray(loopId).mk3LoopLength & vbNewLine)
+                    sw.Write(VariablesPanel.loopArray(loopId).mk3LoopLoadTopology & vbNewLine)
                 End If
 
             End If
@@ -102,23 +98,23 @@ Partial Public Class frmMain
         sw.Write(VariablesPanel.accFitted & vbNewLine)
 
         If VariablesPanel.accFitted Then
-            For loop1 = 1 To MAX_LOOP_CARD_COUNT
-                If VariablesPanel.loopFitted(loop1) Then
+            For loopId = 1 To MAX_LOOP_CARD_COUNT
+                If VariablesPanel.loopFitted(loopId) Then
                     ' And binds tighter than Or, so this reads (EN54pt23 and configured) or
                     ' Standard. An EN54pt23 loop that is not yet configured writes no micro DAU
                     ' lines at all.
-                    If VariablesPanel.loopArray(loop1).mk3LoopFlag And VariablesPanel.loopArray(loop1).mk3LoopConfigured Or VariablesPanel.loopArray(loop1).mk3LoopFlag = False Then
+                    If VariablesPanel.loopArray(loopId).mk3LoopFlag And VariablesPanel.loopArray(loopId).mk3LoopConfigured Or VariablesPanel.loopArray(loopId).mk3LoopFlag = False Then
                         ' Each loop that passes writes its micro DAU count, then two lines
                         ' (speaker count, volume) for every "Micro DAU" child of its node. The
                         ' count line comes first so the number of pairs that follow is known.
-                        sw.Write(VariablesPanel.microDAUCount(loop1))
+                        sw.Write(VariablesPanel.microDAUCount(loopId))
                         sw.Write(vbNewLine)
                         'the micro panel will only show if the loop is at least C or Standard
                         Dim node As TreeNode, DAU As VariablesPanel.DAUStructure
-                        If Not VariablesPanel.vaNodes(loop1) Is Nothing Then
-                            For Each node In VariablesPanel.vaNodes(loop1).Nodes
+                        If Not VariablesPanel.vaNodes(loopId) Is Nothing Then
+                            For Each node In VariablesPanel.vaNodes(loopId).Nodes
                                 If node.Name = "Micro DAU" Then
-                                    DAU = CType(node.Tag, VariablesPanel.DAUStructure)
+                                    DAU = node.Tag
                                     sw.Write(DAU.speakerCount)
                                     sw.Write(vbNewLine)
                                     sw.Write(DAU.volume)
@@ -137,11 +133,11 @@ Partial Public Class frmMain
         sw.Write("Device counts" & vbNewLine)
 
         '#Device Counts
-        For loop1 = 1 To MAX_LOOP_CARD_COUNT
-            If VariablesPanel.loopFitted(loop1) Then
-                For i = 1 To VariablesPanel.deviceTypeCount
-                    j = VariablesPanel.loopArray(loop1).deviceQuantities(i)
-                    sw.Write(j & vbNewLine)
+        For loopId = 1 To MAX_LOOP_CARD_COUNT
+            If VariablesPanel.loopFitted(loopId) Then
+                For deviceId = 1 To VariablesPanel.deviceTypeCount
+                    quantity = VariablesPanel.loopArray(loopId).deviceQuantities(deviceId)
+                    sw.Write(quantity & vbNewLine)
                 Next
             End If
         Next
@@ -269,16 +265,15 @@ Partial Public Class frmMain
     End Sub
     Private Sub TreeViewCompactSystem_DoubleClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles TreeViewCompactSystem.DoubleClick
         Dim selectedNode As TreeNode
-        Dim parentNode As TreeNode
+        Dim clickedNode As TreeNode
         Dim tagStructure As VariablesPanel.nodeTagStructure
         Dim testPoint As Point = New Point(e.X, e.Y)
         Dim tagString As Object
-        tagString = testPoint
-        parentNode = TreeViewCompactSystem.GetNodeAt(tagString)
+        clickedNode = TreeViewCompactSystem.GetNodeAt(testPoint)
         selectedNode = TreeViewCompactSystem.SelectedNode
         ' Acts only when the node under the cursor has the same text as the selected node, so
         ' double-clicking empty space does nothing.
-        If parentNode IsNot Nothing AndAlso parentNode.Text = selectedNode.Text Then
+        If clickedNode IsNot Nothing AndAlso clickedNode.Text = selectedNode.Text Then
             'Double clicked one of the icons
             If TypeOf selectedNode.Tag Is VariablesPanel.nodeTagStructure Then
                 tagStructure = selectedNode.Tag
@@ -345,19 +340,19 @@ Partial Public Class frmMain
     ''' </summary>
     Public Sub totalDeviceCount(loopNum As Integer)
 
-        Dim loop1 As Integer
+        Dim deviceId As Integer
         VariablesPanel.loopArray(loopNum).totalDeviceCount = 0
 
         ' Only device types flagged as device nodes are counted. Other entries in deviceArray add
         ' nothing even when their quantity is nonzero.
-        For loop1 = 1 To VariablesPanel.deviceTypeCount
-            If VariablesPanel.deviceArray(loop1).deviceNode Then
-                If InStr(LCase(VariablesPanel.deviceArray(loop1).description), "pair") <> 0 Then
+        For deviceId = 1 To VariablesPanel.deviceTypeCount
+            If VariablesPanel.deviceArray(deviceId).deviceNode Then
+                If InStr(LCase(VariablesPanel.deviceArray(deviceId).description), "pair") <> 0 Then
                     VariablesPanel.loopArray(loopNum).totalDeviceCount =
-                        VariablesPanel.loopArray(loopNum).totalDeviceCount + (VariablesPanel.loopArray(loopNum).deviceQuantities(loop1) * 2)
+                        VariablesPanel.loopArray(loopNum).totalDeviceCount + (VariablesPanel.loopArray(loopNum).deviceQuantities(deviceId) * 2)
                 Else
                     VariablesPanel.loopArray(loopNum).totalDeviceCount =
-                        VariablesPanel.loopArray(loopNum).totalDeviceCount + VariablesPanel.loopArray(loopNum).deviceQuantities(loop1)
+                        VariablesPanel.loopArray(loopNum).totalDeviceCount + VariablesPanel.loopArray(loopNum).deviceQuantities(deviceId)
                 End If
 
             End If
@@ -401,16 +396,16 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub ZALBEFENNewConfigToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ZALBEFENNewConfigToolStripMenuItem.Click
-        Dim dialogResult1 As DialogResult
+        Dim answer As DialogResult
         ' Only asks for confirmation when there are unsaved changes.
         If VariablesPanel.configSaved = False Then
-            dialogResult1 = MsgBox("Any unsaved configuration data will be lost. Are you sure?",
+            answer = MsgBox("Any unsaved configuration data will be lost. Are you sure?",
             vbYesNo + vbQuestion + vbDefaultButton1, "Clear The Current Configuration")
         Else
-            dialogResult1 = DialogResult.Yes
+            answer = DialogResult.Yes
         End If
 
-        If dialogResult1 = DialogResult.Yes Then
+        If answer = DialogResult.Yes Then
             clearConfiguration()
         End If
     End Sub

@@ -148,17 +148,17 @@ Partial Public Class frmMain
         removeLoopCard()
     End Sub
 
-    Private Sub TreeView1_Click(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeViewCompactSystem.Click
-        Dim nod As TreeNode
-        Dim node As New nodeTagStructure
-        Dim xy As New Point(e.X, e.Y)
+    Private Sub TreeViewCompactSystem_Click(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeViewCompactSystem.Click
+        Dim clickedNode As TreeNode
+        Dim nodeTag As New nodeTagStructure
+        Dim clickPoint As New Point(e.X, e.Y)
         If deviceInfo.Visible Then
-            nod = TreeViewCompactSystem.GetNodeAt(xy)
+            clickedNode = TreeViewCompactSystem.GetNodeAt(clickPoint)
             ' A click on empty space finds no node.
-            If nod IsNot Nothing AndAlso TypeOf nod.Tag Is nodeTagStructure Then
-                node = nod.Tag
-                If deviceArray(node.deviceId).deviceNode Then
-                    deviceInfo.showDevice(nod)
+            If clickedNode IsNot Nothing AndAlso TypeOf clickedNode.Tag Is nodeTagStructure Then
+                nodeTag = clickedNode.Tag
+                If deviceArray(nodeTag.deviceId).deviceNode Then
+                    deviceInfo.showDevice(clickedNode)
                 End If
             End If
         End If
@@ -166,11 +166,11 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub TreeView1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TreeViewCompactSystem.KeyPress
+    Private Sub TreeViewCompactSystem_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TreeViewCompactSystem.KeyPress
         Dim selectedNode As TreeNode
         Dim nodeTagInfo As nodeTagStructure
         Dim parentNode As TreeNode
-        Dim resultDsub25 As DialogResult
+        Dim quantityResult As DialogResult
 
         If Not TreeViewCompactSystem.SelectedNode Is Nothing Then
             selectedNode = TreeViewCompactSystem.SelectedNode
@@ -184,8 +184,8 @@ Partial Public Class frmMain
                     If IsNumeric(e.KeyChar) Then
                         TreeViewCompactSystem.Enabled = False
                         input.setLoopAndDevice(nodeTagInfo.loopId, nodeTagInfo.deviceId)
-                        resultDsub25 = input.ShowDialog()
-                        If resultDsub25 = System.Windows.Forms.DialogResult.OK Then
+                        quantityResult = input.ShowDialog()
+                        If quantityResult = System.Windows.Forms.DialogResult.OK Then
                             ' Keeps the "quantity  -  description" layout used when the node was
                             ' created as "0  -  ".
                             selectedNode.Text = loopArray(nodeTagInfo.loopId).deviceQuantities(nodeTagInfo.deviceId) & "  -  " & deviceArray(nodeTagInfo.deviceId).description
@@ -216,7 +216,7 @@ Partial Public Class frmMain
     ''' Right-click selects the node under the cursor first. The context menu handlers act on
     ''' SelectedNode, so without this they would act on the previously selected node.
     ''' </summary>
-    Private Sub TreeView1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeViewCompactSystem.MouseUp
+    Private Sub TreeViewCompactSystem_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeViewCompactSystem.MouseUp
         ' Show the shortcut menu only if the right mouse button is clicked.
 
         Dim objNode As TreeNode
@@ -397,7 +397,7 @@ Partial Public Class frmMain
     Private Sub RemoveAudioControlleToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RemoveAudioControlleToolStripMenuItem.Click
         Dim userResponse As Integer
         Dim loopNum As Integer            ' associate integer with loop count
-        Dim loopCount As Integer        ' variable we use in the for loops to remove stuff
+        Dim deviceId As Integer        ' variable we use in the for loops to remove stuff
         ' deleting nodes that are children of the loop card
         ' by saying which loop we want to delete a node from
 
@@ -422,12 +422,12 @@ Partial Public Class frmMain
                 End If
                 microDAUCount(loopNum) = 0                  ' set microdau count to zero
 
-                For loopCount = 1 To deviceTypeCount                      ' looking through all the devices
+                For deviceId = 1 To deviceTypeCount                      ' looking through all the devices
                     ' Mains DAU quantities are found by exact description text, not by device id.
-                    If deviceArray(loopCount).description = "Mains Powered Distributed Amplifier Unit" Then
-                        loopArray(loopNum).deviceQuantities(loopCount) = 0
+                    If deviceArray(deviceId).description = "Mains Powered Distributed Amplifier Unit" Then
+                        loopArray(loopNum).deviceQuantities(deviceId) = 0
                     End If
-                Next loopCount
+                Next deviceId
             End If
         Next loopNum
 
@@ -444,10 +444,10 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub addVADevicesToLoop(ByVal loopNode As TreeNode)
-        Dim loopCount As Integer
+        Dim deviceId As Integer
         Dim deviceNode As TreeNode
-        Dim node1 As nodeTagStructure = loopNode.Tag
-        With node1
+        Dim loopTag As nodeTagStructure = loopNode.Tag
+        With loopTag
             ' Only a tag marked as a loop node gets VA devices added.
             If .loopNode Then
                 ' The "0  -  " prefix matches the quantity format written by the key press
@@ -459,33 +459,33 @@ Partial Public Class frmMain
                 ' hubNode False and their own deviceId.
                 .hubNode = True
                 .nodeDescription = "VA Devices"
-                vaNodes(.loopId).Tag = node1
+                vaNodes(.loopId).Tag = loopTag
                 .hubNode = False
-                For loopCount = 1 To deviceTypeCount
-                    If deviceArray(loopCount).inuse Then
-                        Dim catagory As String = deviceArray(loopCount).treeViewCatagory
+                For deviceId = 1 To deviceTypeCount
+                    If deviceArray(deviceId).inuse Then
+                        Dim catagory As String = deviceArray(deviceId).treeViewCatagory
                         Select Case catagory
                             Case "VA Devices"
-                                deviceNode = vaNodes(.loopId).Nodes.Add(deviceArray(loopCount).description, "0  -  " & deviceArray(loopCount).description, deviceArray(loopCount).treeViewImage, deviceArray(loopCount).treeViewImage)
+                                deviceNode = vaNodes(.loopId).Nodes.Add(deviceArray(deviceId).description, "0  -  " & deviceArray(deviceId).description, deviceArray(deviceId).treeViewImage, deviceArray(deviceId).treeViewImage)
                                 deviceNode.ContextMenuStrip = ContextMenuDevices
-                                deviceNodes(.loopId, loopCount) = deviceNode
-                                deviceNode.ToolTipText = deviceArray(loopCount).tooltip & " ("
+                                deviceNodes(.loopId, deviceId) = deviceNode
+                                deviceNode.ToolTipText = deviceArray(deviceId).tooltip & " ("
                                 ' Stored currents are divided by 1000 before the mA suffix: a
                                 ' stored 250 shows as 0.25mA.
-                                deviceNode.ToolTipText = deviceNode.ToolTipText & "IQ: " & deviceArray(loopCount).quiescentCurrent / 1000
-                                deviceNode.ToolTipText = deviceNode.ToolTipText & "mA. IA: " & deviceArray(loopCount).alarmCurrent / 1000 & "mA)"
-                                .deviceId = loopCount
-                                .nodeDescription = deviceArray(loopCount).description
-                                deviceNode.Tag = node1
+                                deviceNode.ToolTipText = deviceNode.ToolTipText & "IQ: " & deviceArray(deviceId).quiescentCurrent / 1000
+                                deviceNode.ToolTipText = deviceNode.ToolTipText & "mA. IA: " & deviceArray(deviceId).alarmCurrent / 1000 & "mA)"
+                                .deviceId = deviceId
+                                .nodeDescription = deviceArray(deviceId).description
+                                deviceNode.Tag = loopTag
                         End Select
                     End If
-                Next loopCount
+                Next deviceId
             End If
         End With
     End Sub
 
     Private Sub SetSpeakerCountAndVolumeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SetSpeakerCountAndVolumeToolStripMenuItem.Click
-        Dim DAU_NODE As New DAUStructure
+        Dim dauData As DAUStructure
 
         formUDAU.setUDAUnode(TreeViewCompactSystem.SelectedNode)
 
@@ -495,12 +495,12 @@ Partial Public Class frmMain
 
         ' The tag is read after the dialog closes, so any DAU values the dialog changed are the
         ' ones stored and used for loop checks.
-        DAU_NODE = TreeViewCompactSystem.SelectedNode.Tag
-        dauInfo(DAU_NODE.loopNum, DAU_NODE.deviceId) = DAU_NODE
-        updateLoopNode(DAU_NODE.loopNum)
+        dauData = TreeViewCompactSystem.SelectedNode.Tag
+        dauInfo(dauData.loopNum, dauData.deviceId) = dauData
+        updateLoopNode(dauData.loopNum)
 
         Dim currentFlag As Boolean
-        currentFlag = checkLoopCurrent(DAU_NODE.loopNum)
+        currentFlag = checkLoopCurrent(dauData.loopNum)
 
         ' Update nodes
         If deviceInfo.Visible Then
@@ -509,10 +509,10 @@ Partial Public Class frmMain
 
         ' An overloaded loop is shown in red until a later check passes and sets it back to black.
         If Not currentFlag Then
-            MsgBox("This loop is overloaded. Please reduce the loading.", vbExclamation, "Loop " & DAU_NODE.loopNum & " Overloaded")
-            loopNodes(DAU_NODE.loopNum).ForeColor = Color.Red
+            MsgBox("This loop is overloaded. Please reduce the loading.", vbExclamation, "Loop " & dauData.loopNum & " Overloaded")
+            loopNodes(dauData.loopNum).ForeColor = Color.Red
         Else
-            loopNodes(DAU_NODE.loopNum).ForeColor = Color.Black
+            loopNodes(dauData.loopNum).ForeColor = Color.Black
         End If
     End Sub
 
@@ -528,7 +528,7 @@ Partial Public Class frmMain
 
     Private Sub clearVariables()
         Dim loopCount As Integer
-        Dim deviceCount As Integer
+        Dim deviceId As Integer
 
         loopCountMk2 = 0
         loopCountMk3 = 0
@@ -553,9 +553,9 @@ Partial Public Class frmMain
             microDAUCount(loopCount) = 0
             mainsDAUCount(loopCount) = 0
             loopArray(loopCount).force1km = False
-            For deviceCount = 1 To deviceTypeCount
-                loopArray(loopCount).deviceQuantities(deviceCount) = 0
-            Next deviceCount
+            For deviceId = 1 To deviceTypeCount
+                loopArray(loopCount).deviceQuantities(deviceId) = 0
+            Next deviceId
         Next loopCount
         EN54Part14 = True
         BS5839Part1 = True
@@ -645,11 +645,11 @@ Partial Public Class frmMain
     Private Sub RemoveMicroDAUToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RemoveMicroDAUToolStripMenuItem.Click
         'remove item from treeview control
         Dim removeNode As TreeNode
-        Dim DAU_NODE As New DAUStructure
+        Dim dauData As DAUStructure
         Dim loopNum As Integer
         removeNode = TreeViewCompactSystem.SelectedNode
-        DAU_NODE = removeNode.Tag
-        loopNum = DAU_NODE.loopNum
+        dauData = removeNode.Tag
+        loopNum = dauData.loopNum
         microDAUCount(loopNum) -= 1
         removeNode.Remove()
         vaNodes(loopNum).Text = "VA Devices - Effective device count: " & microDAUCount(loopNum) * uDAUPseudoDeviceCount

@@ -239,7 +239,7 @@ Partial Public Class frmMain
     Sub changeLoopMode(ByVal loopId As Integer, ByVal mode As Integer)
         If loopArray(loopId).mk3LoopFlag Then 'if loop is a mk3 (en54pt23) card
             If Not mode = loopArray(loopId).modeOfOperation Then
-                If mode = 0 Then 'if current loop needs changing to standard device
+                If mode = mk3LoopModeOfOperation.LOOP_MODE_STANDARD Then 'if current loop needs changing to standard device
                     loopArray(loopId).loopMaxAlarmCurrent = MAX_LOOP_CARD_CURRENT_MK2
                     loopNodes(loopId).SelectedImageKey = "CardMk3"
                     loopNodes(loopId).ImageKey = "CardMk3"

@@ -209,7 +209,7 @@ Public Class input
     ''' shows 0. For mk3 loops the max is refreshed first from profile, length and alarm current.
     ''' </summary>
     Private Function manageRemainingCount(ByVal display As Boolean) As Boolean
-        Dim ltmp As UInt16
+        Dim remainingCount As UInt16
         Dim overCurrent As Boolean = False
 
         If (loopArray(loopId).mk3LoopFlag) Then
@@ -219,16 +219,16 @@ Public Class input
 
         Call frmMain.totalDeviceCount(loopId)
 
-        ' Subtracts only when the result cannot go below zero, as ltmp is UInt16.
+        ' Subtracts only when the result cannot go below zero, as remainingCount is UInt16.
         If (loopArray(loopId).totalDeviceCount <= loopArray(loopId).loopMaxDeviceCount) Then
-            ltmp = loopArray(loopId).loopMaxDeviceCount - loopArray(loopId).totalDeviceCount
+            remainingCount = loopArray(loopId).loopMaxDeviceCount - loopArray(loopId).totalDeviceCount
         Else
-            ltmp = 0
+            remainingCount = 0
             overCurrent = True
         End If
 
         If display Then
-            LabelRemain.Text = ltmp
+            LabelRemain.Text = remainingCount
         End If
 
         Return overCurrent
@@ -238,13 +238,13 @@ Public Class input
 
 #Region "Alarm Current Progress Bar"
     Private Sub updateAlarmCurrentProgressBar()
-        Dim ltmp As Double
+        Dim loadShare As Double
         Dim percent As UInt16
         Dim labelText As String
         ' Share of the loop's alarm current budget in use, e.g. 0.25 of 0.5 gives 50%.
-        ltmp = loopArray(loopId).alarmCurrentFromLoop / loopArray(loopId).loopMaxAlarmCurrent
+        loadShare = loopArray(loopId).alarmCurrentFromLoop / loopArray(loopId).loopMaxAlarmCurrent
 
-        percent = Int(ltmp * 100)
+        percent = Int(loadShare * 100)
         labelText = "Loop alarm load - " & percent & "%"
 
         GroupBoxProgressBar.Text = "Loop alarm load - Overloaded"
@@ -273,26 +273,26 @@ Public Class input
     ''' first so those limits match the loop as it stands.
     ''' </summary>
     Private Sub addOne()
-        Dim ltmp As UInt16
+        Dim newTotal As UInt16
         ' this code will add one to the count - it will work out how to display
 
-        ltmp = currentTotal
-        ltmp += 1
+        newTotal = currentTotal
+        newTotal += 1
         determineMax()
-        processInput(ltmp)
+        processInput(newTotal)
     End Sub
     ''' <summary>
     ''' Splits currentTotal into decimal digits, e.g. 127 gives 1, 2 and 7. VB's / divides as
     ''' Double, hence Int to drop the fraction.
     ''' </summary>
     Private Sub determineDisplayHTUs()
-        Dim ltmp As UInt16
+        Dim remainder As UInt16
         ' we now need to work out how to display this - it may be in hundreds, tens and units
-        ltmp = currentTotal
+        remainder = currentTotal
         currentHundreds = CInt(Int(currentTotal / 100))
-        ltmp = ltmp - (100 * currentHundreds)
-        currentTens = CInt(Int(ltmp / 10))
-        currentUnits = ltmp - (10 * currentTens)
+        remainder = remainder - (100 * currentHundreds)
+        currentTens = CInt(Int(remainder / 10))
+        currentUnits = remainder - (10 * currentTens)
 
         ' display the new total on the form
         TextBoxHundreds.Text = currentHundreds
@@ -303,17 +303,17 @@ Public Class input
         subtractOne()
     End Sub
     ''' <summary>
-    ''' Guarded because ltmp is UInt16 and VB checks overflow, so taking one from zero would throw
+    ''' Guarded because newTotal is UInt16 and VB checks overflow, so taking one from zero would throw
     ''' rather than wrap.
     ''' </summary>
     Private Sub subtractOne()
-        Dim ltmp As UInt16
+        Dim newTotal As UInt16
 
         If currentTotal <> 0 Then
-            ltmp = currentTotal
-            ltmp -= 1
+            newTotal = currentTotal
+            newTotal -= 1
             determineMax()
-            processInput(ltmp)
+            processInput(newTotal)
         End If
 
     End Sub
@@ -495,18 +495,18 @@ Public Class input
     ''' device count is refreshed from the new alarm current before the device total is counted.
     ''' </summary>
     Private Sub OK_Button_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OK_Button.Click
-        Dim lnodetag As nodeTagStructure
+        Dim nodeTag As nodeTagStructure
         Dim tag As Object
 
         tag = frmMain.TreeViewCompactSystem.SelectedNode().Tag()
         If tag Is Nothing Then
-            lnodetag = Nothing
+            nodeTag = Nothing
         Else
-            lnodetag = CType(tag, nodeTagStructure)
+            nodeTag = CType(tag, nodeTagStructure)
         End If
 
-        lnodetag.deviceCount = currentTotal
-        frmMain.TreeViewCompactSystem.SelectedNode().Tag() = lnodetag
+        nodeTag.deviceCount = currentTotal
+        frmMain.TreeViewCompactSystem.SelectedNode().Tag() = nodeTag
 
         loopArray(loopId).deviceQuantities(deviceId) = currentTotal
 
@@ -543,12 +543,12 @@ Public Class input
 
 #Region "Update PSU Load"
     Private Sub updatePsuLoopLoadProgressBar()
-        Dim ltmp As Double
+        Dim psuLoad As Double
         Dim percent As Integer
 
-        ltmp = Calc.psuLoopLoad(False)
+        psuLoad = Calc.psuLoopLoad(False)
         ' Truncated, not rounded: 0.299 of 0.6 gives 49%.
-        percent = CInt(Int(ltmp / maxPSULoopLoading * 100))
+        percent = CInt(Int(psuLoad / maxPSULoopLoading * 100))
         GroupBoxPSU.Text = "PSU combined loop load - " & percent & "%"
 
         If (percent > 100) Then

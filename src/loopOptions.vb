@@ -121,13 +121,13 @@ Public Class loopOptions
     End Sub
 
     Private Sub ButtonSaveDefaults_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSaveDefaults.Click
-        Dim filen As System.IO.StreamWriter
+        Dim writer As System.IO.StreamWriter
         ' make a default configuration file
         Try
-            filen = New System.IO.StreamWriter(Application.StartupPath & "\loopOptions.cfg")
-            filen.WriteLine("File controls loop tree view display options")
-            writeLoopOptions(filen)
-            filen.Close()
+            writer = New System.IO.StreamWriter(Application.StartupPath & "\loopOptions.cfg")
+            writer.WriteLine("File controls loop tree view display options")
+            writeLoopOptions(writer)
+            writer.Close()
             ' Stays disabled until the next change to one of the controls.
             ButtonSaveDefaults.Enabled = False
             MsgBox("Treeview settings saved", MsgBoxStyle.OkOnly Or MsgBoxStyle.Information, "Treeview Management")
