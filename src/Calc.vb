@@ -359,9 +359,9 @@ Module Calc
         ' Capacities needed for the same currents. battery30 works to 72 hours, matching its
         ' label.
         capacity = (battery24(quiescentCurrent, alarmCurrent, alarmTime))
-        frmMain.Label24hrs.Text = CStr(Format(capacity, "###.##Ah")) + " for 24Hrs"
+        frmMain.Label24hrs.Text = Format(capacity, "###.##Ah") + " for 24Hrs"
         capacity = (battery30(quiescentCurrent, alarmCurrent, alarmTime))
-        frmMain.Label72hrs.Text = CStr(Format(capacity, "###.##Ah")) + " for 72Hrs"
+        frmMain.Label72hrs.Text = Format(capacity, "###.##Ah") + " for 72Hrs"
     End Sub
 
     Private Function get_alarm_derate(ByVal alarm_current_temp)

@@ -101,9 +101,9 @@ Class DialogLoopConfigure
             If dialogLoopStructure.mk3LoopLength <> 0 Then
                 If loopArray(aloopId).mk3LoopConfigured Then
                     ' For example, 500 m with a 50 m interval and a 50 m minimum gives position 10.
-                    HScrollBarLoopLength.Value = CSng((dialogLoopStructure.mk3LoopLength / profile.lengthInterval) - lengthIndex)
+                    HScrollBarLoopLength.Value = (dialogLoopStructure.mk3LoopLength / profile.lengthInterval) - lengthIndex
                 Else
-                    HScrollBarLoopLength.Value = CSng(((profile.maxLength / profile.lengthInterval) - lengthIndex))
+                    HScrollBarLoopLength.Value = (profile.maxLength / profile.lengthInterval) - lengthIndex
                 End If
             End If
         End If
@@ -192,11 +192,11 @@ Class DialogLoopConfigure
         ' minLength must be at least lengthInterval, otherwise the UInt16 conversion overflows.
         ' For example, with min 100, interval 50 and max 2000, the offset is 1 and the range is
         ' 1..39.
-        lengthIndex = CSng((profile.minLength / profile.lengthInterval) - 1.0F)
-        HScrollBarLoopLength.Maximum = CSng(((profile.maxLength / profile.lengthInterval) - lengthIndex))
-        HScrollBarLoopLength.Minimum = CSng(((profile.minLength / profile.lengthInterval) - lengthIndex))
+        lengthIndex = (profile.minLength / profile.lengthInterval) - 1.0F
+        HScrollBarLoopLength.Maximum = (profile.maxLength / profile.lengthInterval) - lengthIndex
+        HScrollBarLoopLength.Minimum = (profile.minLength / profile.lengthInterval) - lengthIndex
         ' The stored length must fall within the new range, otherwise setting Value throws.
-        HScrollBarLoopLength.Value = CSng(((dialogLoopStructure.mk3LoopLength / profile.lengthInterval) - lengthIndex))
+        HScrollBarLoopLength.Value = (dialogLoopStructure.mk3LoopLength / profile.lengthInterval) - lengthIndex
 
         ' ValueChanged does not fire when Value is unchanged, so the label is refreshed
         ' explicitly.
@@ -212,7 +212,7 @@ Class DialogLoopConfigure
 
     Private Sub HScrollValueChange(ByVal value As Integer)
         ' For example, position 10 × 50 m gives 500 m with a 50 m minimum, 550 m with a 100 m one.
-        dialogLoopStructure.mk3LoopLength = CSng(((HScrollBarLoopLength.Value + lengthIndex) * profile.lengthInterval))
+        dialogLoopStructure.mk3LoopLength = (HScrollBarLoopLength.Value + lengthIndex) * profile.lengthInterval
         LabelLoopLength.Text = "Loop length: " & ((HScrollBarLoopLength.Value + lengthIndex) * profile.lengthInterval) & "m"
     End Sub
 

@@ -7,7 +7,7 @@ Partial Public Class FormSplashScreen
     ' Splash Screen. Uses Timer control and creates the illusion of fading in and fading out.
     ' During Timer_Tick event it hides the form and opens the next one.
     '
-    Private Sub NewSplashScreen_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormSplashScreen_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 
         ' Set up the dialog text at runtime according to the application's 

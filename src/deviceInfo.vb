@@ -32,7 +32,7 @@ Public Class deviceInfo
         ' nodeTagStructure.
         If currentNode.Name <> "Micro DAU" Then
             node = currentNode.Tag
-            Dim maxInFIre As Integer = deviceArray(node.deviceId).maxInFire
+            Dim maxInFire As Integer = deviceArray(node.deviceId).maxInFire
             Dim constraint As Integer = deviceArray(node.deviceId).constraint
 
 

@@ -154,16 +154,16 @@ Public Class inputMA
 
         ' Splits the value across the wheels, e.g. 247 gives 2, then 47 gives 4, then 7 is left
         ' for units.
-        current = Int(currentValue / 100I)
+        current = Int(currentValue / 100)
         TextBoxHundreds.Text = current
 
         'subtract what has been appliied so far from existing
-        currentValue = currentValue - (current * 100I)
-        current = Int(currentValue / 10I)
+        currentValue = currentValue - (current * 100)
+        current = Int(currentValue / 10)
         TextBoxTens.Text = current
 
         'subtract what has been applied so far from existing
-        currentValue = currentValue - (current * 10I)
+        currentValue = currentValue - (current * 10)
         TextBoxUnits.Text = currentValue
     End Sub
 
@@ -177,15 +177,15 @@ Public Class inputMA
     End Sub
 
     Private Sub determineWheelMaximums(ByVal maxSettinginMA As Double)
-        If maxSettinginMA > 100I Then
+        If maxSettinginMA > 100 Then
             ' For 250 this gives hundreds max 2, with tens and units up to 9. The total check
             ' covers 251..299.
-            maxHundreds = Int(maxSettinginMA / 100I)
+            maxHundreds = Int(maxSettinginMA / 100)
             maxTens = 9
             maxUnits = 9
-        ElseIf (maxSettinginMA > 10I) Then
+        ElseIf (maxSettinginMA > 10) Then
             maxHundreds = 0
-            maxTens = Int(maxSettinginMA / 10I)
+            maxTens = Int(maxSettinginMA / 10)
             maxUnits = 9
         Else
             maxHundreds = 0
