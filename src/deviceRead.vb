@@ -49,9 +49,8 @@ Module deviceRead
                 ' The slot is taken before the file is opened, so a file that fails to read still
                 ' uses up an index without marking it inuse.
                 deviceTypeCount += 1
-                Dim Path As String = foundFile
                 Try
-                    Dim MyReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(Path)
+                    Dim MyReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(foundFile)
                     MyReader.TextFieldType = FileIO.FieldType.Delimited
                     MyReader.SetDelimiters(",")
                     ' Each record spans 16 lines, and only the first comma-separated field of each
@@ -146,12 +145,12 @@ Module deviceRead
                             deviceArray(deviceTypeCount).deviceNode = True
 
                         Catch ex As FileIO.MalformedLineException
-                            MsgBox("File problem - " & Path & " badly formed fields", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Problem Reading Device File")
+                            MsgBox("File problem - " & foundFile & " badly formed fields", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Problem Reading Device File")
                         End Try
                     End While
                     MyReader.Close()
                 Catch ex As Exception
-                    MsgBox("File problem - " & Path, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Problem Reading Device File")
+                    MsgBox("File problem - " & foundFile, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Problem Reading Device File")
                 End Try
 
             End If
@@ -184,10 +183,9 @@ Module deviceRead
             Dim fields As String()
             If Microsoft.VisualBasic.Right(foundFile, 4) = ".hub" Then
                 deviceTypeCount += 1
-                Dim Path As String = foundFile
                 ' Unlike readDeviceTypes, there is no outer Try here. An unreadable hub file, or a
                 ' record cut short, raises to the caller.
-                Dim MyReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(Path)
+                Dim MyReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(foundFile)
                 MyReader.TextFieldType = FileIO.FieldType.Delimited
                 MyReader.SetDelimiters(",")
                 ' Hub records are six lines: a discarded line, then category, class, description,

@@ -357,7 +357,6 @@ Public Class frmInterface
     ''' are left unchanged.
     ''' </summary>
     Private Sub setNodeCurrent()
-        Dim treeInterfaceData As nodeDataStructure
         Dim treeNodeData As nodeDataStructure = TreeViewInterface.SelectedNode.Tag
         Dim maxCurrentEntryValue As Double
         Dim sectorRemainder As Double
@@ -400,7 +399,6 @@ Public Class frmInterface
             ' nodeDataStructure is a value type, so the copy taken from Tag must be stored back or
             ' the edit is lost.
             TreeViewInterface.SelectedNode.Tag = treeNodeData
-            treeInterfaceData = interfaceNode.Tag
             updateCurrents()
         End If
 
@@ -690,7 +688,6 @@ Public Class frmInterface
 
     Private Sub writeReport(ByVal filename As String)
         Dim Report As StreamWriter
-        Dim treeInterfaceData As nodeDataStructure
         Dim treeNodeData As nodeDataStructure
         Dim zoneRecognition = False
 
@@ -792,9 +789,7 @@ Public Class frmInterface
     ''' </summary>
     Private Sub saveConfiguration(ByVal filename As String)
         Dim Configuration As StreamWriter
-        Dim treeInterfaceData As nodeDataStructure
         Dim treeNodeData As nodeDataStructure
-        Dim nodeName As String
 
         Configuration = New StreamWriter(filename)
 
@@ -844,7 +839,6 @@ Public Class frmInterface
 
     Private Sub openConfiguration(ByVal filename As String)
         Dim Configuration As StreamReader
-        Dim treeInterfaceData As nodeDataStructure
         Dim treeNodeData As nodeDataStructure
         Dim nodeName As String
         Dim nodeCount As Integer

@@ -310,7 +310,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub CopperNetworkCardToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CopperNetworkCardToolStripMenuItem.Click
-        Dim selectedNode As New TreeNode
+        Dim selectedNode As TreeNode
         Dim networkNode As TreeNode
 
         selectedNode = TreeViewCompactSystem.SelectedNode

@@ -300,7 +300,7 @@ Partial Public Class frmMain
 
     Private Sub FibreNetworkCardToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         'add compact node under compact system
-        Dim activeNode As New TreeNode
+        Dim activeNode As TreeNode
         Dim newNetworkNode As TreeNode
 
         activeNode = TreeViewCompactSystem.SelectedNode
@@ -750,8 +750,6 @@ Partial Public Class frmMain
         Else
             nodeArray(0).Text = "Compact Panel. " & currentTotal & " devices."
         End If
-
-        checkPanelTotalDeviceCount = checkPanelTotalDeviceCount
 
     End Function
 End Class

@@ -1,8 +1,3 @@
-Imports System.IO.Ports
-Imports Microsoft.Win32
-Imports System.Math
-Imports System.String
-
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
