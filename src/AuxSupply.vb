@@ -215,12 +215,12 @@ Public Class AuxSupply
         'always show the wheel value
         aTextBox.Text = newValue
 
-        Dim aQuiescentCurrent As UInt16
+        Dim auxAlarmCurrent As UInt16
 
         'Get the current alarm current set by the AUX supply
-        aQuiescentCurrent = getCurrentAlarmCurrent()
+        auxAlarmCurrent = getCurrentAlarmCurrent()
 
-        If aQuiescentCurrent > AUX_SUPPLY_MAX_CURRENT_MA Then
+        If auxAlarmCurrent > AUX_SUPPLY_MAX_CURRENT_MA Then
             aTextBox.Text = originalText
         End If
 
