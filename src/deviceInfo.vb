@@ -32,7 +32,6 @@ Public Class deviceInfo
         ' nodeTagStructure.
         If currentNode.Name <> "Micro DAU" Then
             node = currentNode.Tag
-            Dim maxInFire As Integer = deviceArray(node.deviceId).maxInFire
             Dim constraint As Integer = deviceArray(node.deviceId).constraint
 
 
@@ -68,7 +67,7 @@ Public Class deviceInfo
             lblQuiescentCurrent.Text = "1500" & "uA"
             ' The value is truncated to whole milliamps, e.g. 0.0456 gives "45mA".
             lblAlarmCurrent.Text = Int(dauData.current * 1000) & "mA"
-            lblmaximum.Text = 5
+            lblmaximum.Text = MAX_MICRO_DAUS
         End If
         Me.Show()
     End Sub

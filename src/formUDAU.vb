@@ -14,8 +14,8 @@ Public Class formUDAU
         Dim udauTemp As VariablesPanel.DAUStructure = dauNode.Tag
 
         ' Index 0 to 9 maps to a speaker count of 1 to 10.
-        udauTemp.speakerCount = Val(cmbSpeakers.SelectedIndex) + 1
-        udauTemp.volume = CInt(Val(cmbVolume.SelectedIndex))
+        udauTemp.speakerCount = cmbSpeakers.SelectedIndex + 1
+        udauTemp.volume = cmbVolume.SelectedIndex
         udauTemp.current = VariablesPanel.udau_current_profile(CInt(udauTemp.speakerCount - 1), udauTemp.volume) * udau_derate
 
         dauNode.Tag = udauTemp
@@ -41,7 +41,7 @@ Public Class formUDAU
 
     End Sub
 
-    Private Sub mDAU_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub formUDAU_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim count As Integer
 
@@ -68,7 +68,7 @@ Public Class formUDAU
 
     End Sub
 
-    Private Sub uDAU_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub formUDAU_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
 
         Dim udauTemp As VariablesPanel.DAUStructure = dauNode.Tag
 
