@@ -144,7 +144,7 @@ Module ReadLoopProfiles
                             Next
                             ' The description is the collection key, so two profiles with the same
                             ' description make Add throw.
-                            loopProfileCollection.Add(loopProfiles(loopProfileIndex), loopProfiles(loopProfileIndex).description, Nothing, Nothing)
+                            loopProfileCollection.Add(loopProfiles(loopProfileIndex), loopProfiles(loopProfileIndex).description)
 
                         End With
 
