@@ -2,6 +2,7 @@ Public Class loopOptions
 
     Private Sub ButtonApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonApply.Click
         Dim resp As MsgBoxResult
+        Dim wasSaved As Boolean = VariablesPanel.configSaved
 
         ' write out these options to the relevant configuration file
         If frmMain.ZALBEFENSaveConfigurationToolStripMenuItem.Enabled Then
@@ -10,6 +11,8 @@ Public Class loopOptions
                 Try
                     frmMain.saveConfiguration(VariablesPanel.configFolder & "\NS123456.cfg")
                     frmMain.openConfiguration(VariablesPanel.configFolder & "\NS123456.cfg")
+                    ' The scratch save and reopen leave the configuration as saved or unsaved as it was.
+                    VariablesPanel.configSaved = wasSaved
                     ' The scratch file is deleted only after a successful reopen; if an exception
                     ' is thrown first, it stays on disk.
                     If IO.File.Exists(VariablesPanel.configFolder & "\NS123456.cfg") Then

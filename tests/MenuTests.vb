@@ -51,6 +51,7 @@ Public Class MenuTests
                    Assert.Equal(3.0, loopArray(1).deviceQuantities(LoopCardTests.DeviceId("SQuad Multisensor Detector")))
                    Assert.Equal(0.0, loopArray(1).deviceQuantities(LoopCardTests.DeviceId("SCubed Sounder")))
                    Assert.False(IO.File.Exists((configFolder & "\NS123456.cfg").Replace("\", "/")))
+                   Assert.False(configSaved)
 
                    Dim defaults = IO.Path.Combine(Application.StartupPath, "loopOptions.cfg")
                    Try
